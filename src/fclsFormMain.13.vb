@@ -311,8 +311,8 @@ Partial Public Class fclsFormMain
                     strRcvd = ""
                     ' Timer counts seconds since midnight. This loop spins for 0.2 s on the UI
                     ' thread.
-                    dblPause = Timer + 0.2
-                    Do While Timer <= dblPause
+                    dblPause = DateAndTime.Timer + 0.2
+                    Do While DateAndTime.Timer <= dblPause
                     Loop
                     bytFunc = 36
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -341,8 +341,8 @@ Partial Public Class fclsFormMain
                     srlPort.Write(strMessage)
                     Do Until srlPort.BytesToWrite = 0
                     Loop
-                    dblPause = Timer + 0.2
-                    Do While Timer <= dblPause
+                    dblPause = DateAndTime.Timer + 0.2
+                    Do While DateAndTime.Timer <= dblPause
                     Loop
 
                     With srlPort
@@ -458,8 +458,8 @@ Partial Public Class fclsFormMain
 
                     If gblnOkCRC = False Then Exit Sub
                     strRcvd = ""
-                    dblPause = Timer + 0.2
-                    Do While Timer <= dblPause
+                    dblPause = DateAndTime.Timer + 0.2
+                    Do While DateAndTime.Timer <= dblPause
                     Loop
                     bytFunc = 35
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -485,8 +485,8 @@ Partial Public Class fclsFormMain
                     srlPort.Write(strMessage)
                     Do Until srlPort.BytesToWrite = 0
                     Loop
-                    dblPause = Timer + 0.2
-                    Do While Timer <= dblPause
+                    dblPause = DateAndTime.Timer + 0.2
+                    Do While DateAndTime.Timer <= dblPause
                     Loop
 
                     With srlPort
@@ -761,8 +761,8 @@ Partial Public Class fclsFormMain
                         Loop
                         ' Parameters are written without waiting for any answer. This 0.05 s pause
                         ' is the only spacing between frames.
-                        dblPause = Timer + 0.05
-                        Do While Timer <= dblPause
+                        dblPause = DateAndTime.Timer + 0.05
+                        Do While DateAndTime.Timer <= dblPause
                         Loop
                         pgbCommStatus.Value += 1
                     Next

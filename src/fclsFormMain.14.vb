@@ -125,9 +125,9 @@ Partial Public Class fclsFormMain
 
                     ' Timer counts seconds since midnight, so this adds a 0.2 s pause before the
                     ' buffers are cleared and the ID is read back.
-                    sngWaitTime = Timer + 0.2 'determine pause length
+                    sngWaitTime = DateAndTime.Timer + 0.2 'determine pause length
                     Do
-                        If Timer > sngWaitTime Then Exit Do 'pause
+                        If DateAndTime.Timer > sngWaitTime Then Exit Do 'pause
                     Loop
 
                     ' Clear anything that arrived for the write command so the read below only

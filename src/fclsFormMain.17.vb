@@ -131,11 +131,11 @@ Partial Public Class fclsFormMain
 
                 srlPort.Write(strOut)
 
-                dblTime = Timer + 0.1
+                dblTime = VB.Timer + 0.1
 
                 ' Busy-waits for up to 0.1 s until exactly bytReadTo bytes are buffered. A reply
                 ' of any other length waits out the full timeout.
-                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or (Timer > dblTime)
+                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or (VB.Timer > dblTime)
 
                 strInString = srlPort.ReadExisting
 
