@@ -17,4 +17,22 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClearCommentsAsksFirst()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.TabControl1.SelectedTab = form.tpgUDLoad
+            form.txtComments.Text = "keep"
+            Using boxes As New Dialogs(DialogResult.No, DialogResult.Yes)
+                form.btnClear.PerformClick()
+                Assert.Equal("keep", form.txtComments.Text)
+                form.btnClear.PerformClick()
+                Assert.Equal("", form.txtComments.Text)
+                Assert.Equal({"Clear comments", "Clear comments"}, boxes.Titles)
+            End Using
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
 End Class

@@ -13,3 +13,31 @@ Module TestForm
     End Function
 
 End Module
+
+' Answers the modal boxes that the form shows while it is alive, as a user would: each box's title
+' is recorded and the box closed with the next answer (the last answer serves every later box).
+Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Titles As New List(Of String)
+    Private ReadOnly mAnswers As DialogResult()
+    Private WithEvents mTimer As New Timer With {.Interval = 20}
+
+    Sub New(ByVal ParamArray answers As DialogResult())
+        mAnswers = answers
+        mTimer.Start()
+    End Sub
+
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If box.Modal AndAlso box.DialogResult = DialogResult.None Then
+                Titles.Add(box.Text)
+                box.DialogResult = mAnswers(Math.Min(Titles.Count, mAnswers.Length) - 1)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
+End Class
