@@ -308,10 +308,10 @@ Partial Public Class fclsFormMain
         bytCheck1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(20).Substring(3, 1))  'HiByte
         ' The hi byte is payload character 3 and the lo byte character 4, one position later than
         ' the other two-byte values. 256 is an Integer literal, so the product does not overflow a
-        ' Byte. Example: &H01 and &H2C give 300, while &HFF and &HFE give 65534 - 65535 = -1.
+        ' Byte. Example: &H01 and &H2C give 300, while &HFF and &HFE give 65534 - 65536 = -2.
         bytCheck2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(20).Substring(4, 1))  'LoByte
         If bytCheck1(0) > 127 Then
-            hsbOffsetHome.Value = (bytCheck1(0) * 256) + bytCheck2(0) - 65535 '  OK
+            hsbOffsetHome.Value = (bytCheck1(0) * 256) + bytCheck2(0) - 65536 '  OK
         Else
             hsbOffsetHome.Value = (bytCheck1(0) * 256) + bytCheck2(0)
         End If

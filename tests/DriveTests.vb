@@ -1,0 +1,233 @@
+Imports System.IO
+Imports Xunit
+
+' The drive jobs of "Drive communication" run from their buttons against the drive stand-in:
+' COM1 an S drive on an echoing RS232 line, COM2 an R drive on RS485. The drives keep their
+' settings for the whole run, so no test checks a value that another one changes, and a test that
+' changes a drive's ID gives it back.
+Public Class DriveTests
+
+    <Fact>
+    Public Sub UploadFillsTheControlsFromEitherDrive()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            For Each port As String In {"COM1", "COM2"}
+                UsePort(form, port)
+                form.mnuDefault.PerformClick()
+                Click(form, form.btnRead, "Upload Data")
+                Assert.Equal({"04.000", "0.250", " Upload complete."}, {form.txtStroke.Text, form.txtLead.Text, form.lblMainStatus.Text})
+                Assert.Equal({-5, 8}, {form.hsbOffset.Value, CInt(form.nudMPoles.Value)})
+                Assert.True(form.optFailRet.Checked And form.optHomeExt.Checked)
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DownloadedValuesComeBackAfterRestoringTheDefaults()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            For Each port As String In {"COM1", "COM2"}
+                Manual(form, port)
+                Click(form, form.btnRead, "Upload Data")
+                form.hsbGainProp.Value = 150
+                form.hsbSpdExt.Value = 1241
+                form.hsbOffsetHome.Value = -300
+                Click(form, form.btnSend, "Download Data")
+                Assert.Equal(" Download complete.", form.lblMainStatus.Text)
+                form.mnuDefault.PerformClick()
+                Click(form, form.btnRead, "Upload Data")
+                Assert.Equal({150, 1241, -300}, {form.hsbGainProp.Value, form.hsbSpdExt.Value, form.hsbOffsetHome.Value})
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DriveIdReadsAndSendsOnEitherDrive()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            ' The S drive with auto-detect off, the R drive with it on.
+            For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "0A"})}
+                If drive(0) = "COM1" Then Manual(form, "COM1")
+                If drive(0) = "COM2" Then UsePort(form, "COM2") : form.mnuAutoDetect.PerformClick()
+                Click(form, form.btnReadIDNum, "Read ID number")
+                Assert.Equal({drive(1), drive(2)}, {form.txtIDNumber.Text, form.lblVersion.Text})
+                form.txtIDNumber.Text = drive(3)
+                Click(form, form.btnSendIDNum, "Read ID number")
+                form.txtIDNumber.Text = "00"
+                Click(form, form.btnReadIDNum, "Read ID number")
+                Assert.Equal(drive(3), form.txtIDNumber.Text)
+                Click(form, form.btnRead, "Upload Data")
+                Assert.Equal(" Upload complete.", form.lblMainStatus.Text)
+                form.txtIDNumber.Text = drive(1)
+                Click(form, form.btnSendIDNum, "Read ID number")
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AutoDetectTakesFamilyAndLineTypeFromWhatItHears()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            ' Each port starts with the other family's settings chosen by hand.
+            For Each isS As Boolean In {True, False}
+                Manual(form, If(isS, "COM1", "COM2"))
+                If isS Then form.mnuRS485.PerformClick() : form.optVersionR.PerformClick()
+                If Not isS Then form.mnuRS232.PerformClick() : form.optVersionS.PerformClick()
+                form.mnuAutoDetect.PerformClick()
+                Click(form, form.btnReadIDNum, "Read ID number")
+                Assert.Equal({isS, isS, Not isS}, {form.optVersionS.Checked, form.mnuRS232.Checked, form.mnuRS485.Checked})
+                Assert.Equal(If(isS, &H208, &H108), form.hsbGainProp.Maximum)
+                Assert.Contains(If(isS, """LINETYPE=0""", """LINETYPE=1"""), File.ReadAllLines(Path.Combine(form.g_AppFolder, "CUSTOMER.INI")))
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CrcIsModbusOverTheFrameBytesAndSixFailuresGiveUp()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            Dim crc As String = ""
+            form.CRC16(Frame(&H99, 3, 0, &H3F, 0, 1), crc)
+            Assert.Equal(Frame(&HA8, &H1E), crc)
+            form.CRC16(Frame(&H99, &H10, 0, &H3E, 0, 1, 2, 0, 5), crc)
+            Assert.Equal(Frame(&HA9, &H4B), crc)
+
+            Using boxes As New Dialogs(DialogResult.OK)
+                For attempt As Integer = 1 To 6
+                    form.gblnWaiting = False
+                    form.gblnOkCRC = False
+                    form.WaitOKCRC()
+                    Assert.Equal(If(attempt < 6, "<<CRC checksum failure. . .", "<<Communication failure."), form.lblMainStatus.Text)
+                Next
+                Assert.Equal({"Communication Status"}, boxes.Titles)
+            End Using
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EchoAheadOfAnUnexpectedReplyLeavesItUnheard()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            Manual(form, "COM1")
+            form.mnuRS485.PerformClick()
+            Using boxes As New Dialogs(DialogResult.Yes, DialogResult.OK)
+                form.btnRead.PerformClick()
+                Assert.Equal({"Upload Data", "Communication Status"}, boxes.Titles)
+            End Using
+            Assert.Equal({"06.000", "<<Communication failure."}, {form.txtStroke.Text, form.lblMainStatus.Text})
+
+            form.mnuRS232.PerformClick()
+            Click(form, form.btnRead, "Upload Data")
+            Assert.Equal("04.000", form.txtStroke.Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RDriveReadBackFormsVerifyAtTheirByteEdges()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            UsePort(form, "COM2")
+            Click(form, form.btnRead, "Upload Data")
+            form.hsbGainIntg.Value = &HF
+            form.hsbGainDerv.Value = &HF0
+            form.hsbPwrOnDelay.Value = 109
+            form.hsbCutoffLT.Value = 13
+            form.hsbFollowError.Value = 4104
+            form.hsbOffsetHome.Value = -1
+            Click(form, form.btnSend, "Download Data")
+            Assert.Equal(" Download complete.", form.lblMainStatus.Text)
+            form.mnuDefault.PerformClick()
+            Click(form, form.btnRead, "Upload Data")
+            Assert.Equal({&HF, &HF0, 109, 13, 4104, -1}, {form.hsbGainIntg.Value, form.hsbGainDerv.Value,
+                form.hsbPwrOnDelay.Value, form.hsbCutoffLT.Value, form.hsbFollowError.Value, form.hsbOffsetHome.Value})
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SentIdThatDoesNotReadBackAsTypedIsAVerifyError()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            UsePort(form, "COM2")
+            form.TabControl1.SelectedTab = form.tpgUDLoad
+            form.txtIDNumber.Text = "A"
+            Using boxes As New Dialogs(DialogResult.OK)
+                form.btnSendIDNum.PerformClick()
+                Assert.Equal({"Read ID number", "Download failure"}, boxes.Titles)
+            End Using
+            Assert.Equal(" Download failure.", form.lblMainStatus.Text)
+            form.txtIDNumber.Text = "03"
+            Click(form, form.btnSendIDNum, "Read ID number")
+            Assert.Equal(" Download complete.", form.lblMainStatus.Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NoReplyAtTheIdIsDriveNotResponding()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            Manual(form, "COM2")
+            form.txtIDNumber.Text = "0E"
+            Using boxes As New Dialogs(DialogResult.Yes, DialogResult.OK)
+                form.btnRead.PerformClick()
+                Assert.Equal({"Upload Data", "Communication Error"}, boxes.Titles)
+            End Using
+            Assert.Equal({"06.000", " Communication error."}, {form.txtStroke.Text, form.lblMainStatus.Text})
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' Clicks a button on the Upload/Download tab and answers the ID prompt.
+    Private Shared Sub Click(ByVal form As fclsFormMain, ByVal button As Button, ByVal prompt As String)
+        form.TabControl1.SelectedTab = form.tpgUDLoad
+        Using boxes As New Dialogs(If(prompt = "Read ID number", DialogResult.OK, DialogResult.Yes))
+            button.PerformClick()
+            Assert.Equal({prompt}, boxes.Titles)
+        End Using
+    End Sub
+
+    ' Chooses a port from the Communication menu as a user's click does (the handler takes the
+    ' selected item; an item stays selected while the menu is not shown, so COM2 comes last).
+    Private Shared Sub UsePort(ByVal form As fclsFormMain, ByVal name As String)
+        Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
+        item.Select()
+        item.PerformClick()
+        Assert.Equal(name, form.srlPort.PortName)
+    End Sub
+
+    ' Auto-detect off, with the port's line type and drive family chosen by hand.
+    Private Shared Sub Manual(ByVal form As fclsFormMain, ByVal port As String)
+        UsePort(form, port)
+        If form.mnuAutoDetect.Checked Then form.mnuAutoDetect.PerformClick()
+        form.TabControl1.SelectedTab = form.tpgUDLoad
+        If port = "COM1" Then
+            form.mnuRS232.PerformClick()
+            form.optVersionS.PerformClick()
+        Else
+            form.mnuRS485.PerformClick()
+            form.optVersionR.PerformClick()
+        End If
+    End Sub
+
+    ' Bytes as the program's frames carry them, one Windows-1252 character each.
+    Private Shared Function Frame(ByVal ParamArray bytes As Byte()) As String
+        Return Text.Encoding.GetEncoding(1252).GetString(bytes)
+    End Function
+
+End Class
