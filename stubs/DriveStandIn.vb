@@ -43,21 +43,26 @@ Public MustInherit Class DriveStandIn
     End Function
 End Class
 
-' The actuator the drive moves: it travels between the retract and extend stops, dwells at each,
-' warms while it moves and cools while it dwells. It takes one step each time the drive is asked.
+' The actuator the drive moves: it travels back and forth between 10 % and 90 % of its LVDT range,
+' dwells at each end, warms while it moves and cools while it dwells. It takes one step for each
+' frame its drive takes.
 Public Class SimulatedActuator
     Public Position As Integer = 2048            ' LVDT counts, 0..4095
-    Public Target As Integer = 4095
+    Public Target As Integer = 3686
     Public Speed As Integer                      ' counts per step, signed
     Public Temperature As Double = 312           ' tenths of a degree Celsius
     Private mDwell As Integer
 
-    Public Sub StepBetween(ByVal retractStop As Integer, ByVal extendStop As Integer)
+    Public ReadOnly Property Extending As Boolean
+        Get
+            Return Target > 2048
+        End Get
+    End Property
+
+    Public Sub [Step]()
         If Position = Target Then
             mDwell += 1
-            If mDwell > 5 Then Target = If(Target = extendStop, retractStop, extendStop) : mDwell = 0
-        ElseIf Target <> retractStop AndAlso Target <> extendStop Then
-            Target = extendStop
+            If mDwell > 5 Then Target = 4096 - Target : mDwell = 0
         End If
         Speed = Math.Max(-60, Math.Min(60, Target - Position))
         Position += Speed
@@ -90,6 +95,7 @@ Friend Class SDrive
     Protected Overrides Function Reply(ByVal f As Byte()) As Byte()
         If f.Length < 8 OrElse Crc(f, f.Length - 2) <> f(f.Length - 2) + 256 * f(f.Length - 1) Then Return Nothing
         If f(0) <> mRegs(&H3E) And f(0) <> &H99 Then Return Nothing
+        Actuator.Step()
         Dim start As Integer = f(2) * 256 + f(3), count As Integer = f(4) * 256 + f(5)
         Select Case f(1)
             Case 3
@@ -97,7 +103,6 @@ Friend Class SDrive
                 Return WithCrc({f(0), f(1), CByte(2 * count)}.Concat(Words(mRegs.Skip(start).Take(count))))
             Case 4
                 If start + count > 12 Then Return Nothing
-                Actuator.StepBetween(mRegs(35), mRegs(36))
                 Return WithCrc({f(0), f(1), CByte(2 * count)}.Concat(Words(Inputs().Skip(start).Take(count))))
             Case &H10
                 If f.Length <> 9 + 2 * count OrElse f(6) <> 2 * count Then Return Nothing
@@ -124,11 +129,11 @@ Friend Class SDrive
     ' Input registers 0..11 as the monitor reads them, from the actuator's present state.
     Private Function Inputs() As Integer()
         Dim a As SimulatedActuator = Actuator
-        Dim atExtend As Boolean = a.Position = mRegs(36), atRetract As Boolean = a.Position = mRegs(35)
+        Dim atStop As Boolean = a.Position = a.Target
         Dim current As Integer = 2048 + 8 * a.Speed + If(a.Speed = 0, 40, 0)
         Return {a.Position, 2048 + (a.Target - a.Position) \ 8, a.Target \ 2, CInt(a.Temperature), current,
             1200 + Math.Abs(a.Speed) * 10, a.Position, If(a.Temperature > 500, &H20, 0),
-            If(a.Target = mRegs(36), 1, 2), If(atExtend, 1, 0) Or If(atRetract, 2, 0) Or If(a.Speed <> 0, 4, 0),
+            If(a.Extending, 1, 2), If(atStop, If(a.Extending, 1, 2), 4),
             0, a.Position}
     End Function
 
@@ -178,7 +183,7 @@ Friend Class RDrive
         If f.Length < 4 OrElse f(f.Length - 1) <> 13 OrElse (f(0) <> mID + &H90 And f(0) <> &H99) Then Return Nothing
         Dim code As String = ChrW(f(1)) & ChrW(f(2))
         Dim payload As Byte() = f.Skip(3).Take(f.Length - 4).ToArray()
-        Actuator.StepBetween(Value("SL"), Value("SH"))
+        Actuator.Step()
         If payload.Length > 0 Then              ' a write: no reply
             If code = "ID" Then mID = payload(0)
             If mPars.ContainsKey(code) Then mPars(code) = ReadBack(code, payload)
@@ -209,9 +214,5 @@ Friend Class RDrive
                 Return {CByte((p(0) - 128) And &HFF), p(1)}
         End Select
         Return p
-    End Function
-
-    Private Function Value(ByVal code As String) As Integer
-        Return mPars(code)(0) * 256 + mPars(code)(1)
     End Function
 End Class
