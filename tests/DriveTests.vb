@@ -9,8 +9,7 @@ Public Class DriveTests
 
     <Fact>
     Public Sub UploadFillsTheControlsFromEitherDrive()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             For Each port As String In {"COM1", "COM2"}
                 UsePort(form, port)
                 form.mnuDefault.PerformClick()
@@ -19,15 +18,12 @@ Public Class DriveTests
                 Assert.Equal({-5, 8}, {form.hsbOffset.Value, CInt(form.nudMPoles.Value)})
                 Assert.True(form.optFailRet.Checked And form.optHomeExt.Checked)
             Next
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub DownloadedValuesComeBackAfterRestoringTheDefaults()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             For Each port As String In {"COM1", "COM2"}
                 Manual(form, port)
                 Click(form, form.btnRead, "Upload Data")
@@ -40,15 +36,12 @@ Public Class DriveTests
                 Click(form, form.btnRead, "Upload Data")
                 Assert.Equal({150, 1241, -300}, {form.hsbGainProp.Value, form.hsbSpdExt.Value, form.hsbOffsetHome.Value})
             Next
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub DriveIdReadsAndSendsOnEitherDrive()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             ' The S drive with auto-detect off, the R drive with it on.
             For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "0A"})}
                 If drive(0) = "COM1" Then Manual(form, "COM1")
@@ -65,15 +58,12 @@ Public Class DriveTests
                 form.txtIDNumber.Text = drive(1)
                 Click(form, form.btnSendIDNum, "Read ID number")
             Next
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub AutoDetectTakesFamilyAndLineTypeFromWhatItHears()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             ' Each port starts with the other family's settings chosen by hand.
             For Each isS As Boolean In {True, False}
                 Manual(form, If(isS, "COM1", "COM2"))
@@ -85,15 +75,12 @@ Public Class DriveTests
                 Assert.Equal(If(isS, &H208, &H108), form.hsbGainProp.Maximum)
                 Assert.Contains(If(isS, """LINETYPE=0""", """LINETYPE=1"""), File.ReadAllLines(Path.Combine(form.g_AppFolder, "CUSTOMER.INI")))
             Next
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub CrcIsModbusOverTheFrameBytesAndSixFailuresGiveUp()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             Dim crc As String = ""
             form.CRC16(Frame(&H99, 3, 0, &H3F, 0, 1), crc)
             Assert.Equal(Frame(&HA8, &H1E), crc)
@@ -109,35 +96,26 @@ Public Class DriveTests
                 Next
                 Assert.Equal({"Communication Status"}, boxes.Titles)
             End Using
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub EchoAheadOfAnUnexpectedReplyLeavesItUnheard()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             Manual(form, "COM1")
             form.mnuRS485.PerformClick()
-            Using boxes As New Dialogs(DialogResult.Yes, DialogResult.OK)
-                form.btnRead.PerformClick()
-                Assert.Equal({"Upload Data", "Communication Status"}, boxes.Titles)
-            End Using
+            Click(form, form.btnRead, "Upload Data", "Communication Status")
             Assert.Equal({"06.000", "<<Communication failure."}, {form.txtStroke.Text, form.lblMainStatus.Text})
 
             form.mnuRS232.PerformClick()
             Click(form, form.btnRead, "Upload Data")
             Assert.Equal("04.000", form.txtStroke.Text)
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub RDriveReadBackFormsVerifyAtTheirByteEdges()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             UsePort(form, "COM2")
             Click(form, form.btnRead, "Upload Data")
             form.hsbGainIntg.Value = &HF
@@ -152,53 +130,39 @@ Public Class DriveTests
             Click(form, form.btnRead, "Upload Data")
             Assert.Equal({&HF, &HF0, 109, 13, 4104, -1}, {form.hsbGainIntg.Value, form.hsbGainDerv.Value,
                 form.hsbPwrOnDelay.Value, form.hsbCutoffLT.Value, form.hsbFollowError.Value, form.hsbOffsetHome.Value})
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub SentIdThatDoesNotReadBackAsTypedIsAVerifyError()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             UsePort(form, "COM2")
-            form.TabControl1.SelectedTab = form.tpgUDLoad
             form.txtIDNumber.Text = "A"
-            Using boxes As New Dialogs(DialogResult.OK)
-                form.btnSendIDNum.PerformClick()
-                Assert.Equal({"Read ID number", "Download failure"}, boxes.Titles)
-            End Using
+            Click(form, form.btnSendIDNum, "Read ID number", "Download failure")
             Assert.Equal(" Download failure.", form.lblMainStatus.Text)
             form.txtIDNumber.Text = "03"
             Click(form, form.btnSendIDNum, "Read ID number")
             Assert.Equal(" Download complete.", form.lblMainStatus.Text)
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub NoReplyAtTheIdIsDriveNotResponding()
-        Dim form As fclsFormMain = TestForm.Start()
-        Try
+        Using form As fclsFormMain = TestForm.Start()
             Manual(form, "COM2")
             form.txtIDNumber.Text = "0E"
-            Using boxes As New Dialogs(DialogResult.Yes, DialogResult.OK)
-                form.btnRead.PerformClick()
-                Assert.Equal({"Upload Data", "Communication Error"}, boxes.Titles)
-            End Using
+            Click(form, form.btnRead, "Upload Data", "Communication Error")
             Assert.Equal({"06.000", " Communication error."}, {form.txtStroke.Text, form.lblMainStatus.Text})
-        Finally
-            form.Dispose()
-        End Try
+        End Using
     End Sub
 
-    ' Clicks a button on the Upload/Download tab and answers the ID prompt.
-    Private Shared Sub Click(ByVal form As fclsFormMain, ByVal button As Button, ByVal prompt As String)
+    ' Clicks a button on the Upload/Download tab, answers the ID prompt and closes any message
+    ' after it; the boxes shown must have the titles given.
+    Private Shared Sub Click(ByVal form As fclsFormMain, ByVal button As Button, ByVal ParamArray titles As String())
         form.TabControl1.SelectedTab = form.tpgUDLoad
-        Using boxes As New Dialogs(If(prompt = "Read ID number", DialogResult.OK, DialogResult.Yes))
+        Using boxes As New Dialogs(If(titles(0) = "Read ID number", DialogResult.OK, DialogResult.Yes))
             button.PerformClick()
-            Assert.Equal({prompt}, boxes.Titles)
+            Assert.Equal(titles, boxes.Titles)
         End Using
     End Sub
 
