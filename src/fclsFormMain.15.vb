@@ -56,14 +56,14 @@ Partial Public Class fclsFormMain
                 ' gives 2.0.
                 sngFastFeed = CSng(intTempSlew / 6.0R)
                 If intTempSlew <> 0 Then
-                    ' CInt rounds to the nearest whole number (half to even) rather than
-                    ' truncating. For example, slider 6 gives a feed of 1.0, 51.2 / 1.0 = 51.2,
-                    ' and CInt gives 51 = &H33, so the bytes are 00 and 33.
-                    lngAccel2008 = CInt(51.2R / sngFastFeed)
+                    ' Int keeps the whole part; the rest goes in the fraction word below. For
+                    ' example, slider 6 gives a feed of 1.0, 51.2 / 1.0 = 51.2,
+                    ' and Int gives 51 = &H33, so the bytes are 00 and 33.
+                    lngAccel2008 = Int(51.2R / sngFastFeed)
                     strTemp = Hex(lngAccel2008)
                     ' PadLeft(4) puts the high byte in digits 0-1 and the low byte in digits 2-3.
                     ' The value has to stay below &H10000 or the substrings pick the wrong digits.
-                    ' Slider 1 gives 51.2 / 0.1667, which rounds to 307, well inside that range.
+                    ' Slider 1 gives 51.2 / 0.1667, which gives 307, well inside that range.
                     strTemp = strTemp.PadLeft(4, "0")
                     strA = strTemp.Substring(0, 2)
                     strB = strTemp.Substring(2, 2)

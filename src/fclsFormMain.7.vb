@@ -404,8 +404,8 @@ Partial Public Class fclsFormMain
         ' Without this test a zero accel would divide 51.2 by zero, and CInt of the infinite
         ' result throws OverflowException.
         If intLoop <> 0 Then
-            ' CInt rounds to the nearest whole number rather than truncating.
-            intStrokeRes = CInt(51.2 / sngAccel)
+            ' Int keeps the whole part; the rest goes in the fraction word below.
+            intStrokeRes = Int(51.2 / sngAccel)
             strTemp = Hex(intStrokeRes)
             strTemp = strTemp.PadLeft(4, "0"c)
             strHome = strTemp.Substring(0, 2)

@@ -63,7 +63,7 @@ Partial Public Class fclsFormMain
         sngBuff = lngBuff / 6
         If lngBuff <> 0 Then
 
-            lngBuff2 = 51.2 / sngBuff
+            lngBuff2 = Int(51.2 / sngBuff)
             strTemp = Hex(lngBuff2)
             strTemp = strTemp.PadLeft(4, "0")
             strHigh = strTemp.Substring(0, 2)

@@ -194,4 +194,19 @@ Public Class DriveTests
         Return Text.Encoding.GetEncoding(1252).GetString(bytes)
     End Function
 
+    <Fact>
+    Public Sub AccelSplitsIntoWholePartAndPositiveFraction()
+        Using form As fclsFormMain = TestForm.Start()
+            form.hsbAccel.Value = 40                        ' 51.2 / (40 / 6) = 7.68
+            Dim drive As String = "", file As String = ""
+            form.DataDownload(drive)
+            form.DataSave2(file)
+            For Each data As String In {drive, file}
+                Dim b As Byte() = Text.Encoding.GetEncoding(form.gstrEncoding).GetBytes(data)
+                Assert.Equal(7, b(10) * 256 + b(11))
+                Assert.InRange(b(12) * 256 + b(13), 679 * 65, 680 * 65)
+            Next
+        End Using
+    End Sub
+
 End Class
