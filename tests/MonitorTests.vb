@@ -1,0 +1,191 @@
+Imports System.Reflection
+Imports Xunit
+
+' Issue 4's drive jobs from the form's own buttons against the drive stand-in (S drive on COM1 on
+' an echoing RS232 line, R drive on COM2 on RS485): stored and LVDT positions and the command
+' reference, single-value sends by label double-click, the monitor, the scan and fault occurrence.
+Public Class MonitorTests
+
+    ' The monitor polls until Stop or until the user leaves its tab; its labels decode the live
+    ' words it shows, and the peak buttons clear the peaks.
+    <Fact>
+    Public Sub MonitorFollowsTheDriveUntilStopped()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            form.TabControl1.SelectedTab = form.tpgHoming
+            form.hsbPositionRet.Value = 500
+            form.btnSendPosRet.PerformClick()
+            form.hsbPositionExt.Value = 3500
+            form.btnSendPosExt.PerformClick()
+            form.TabControl1.SelectedTab = form.tpgMonDrive
+            Dim positions As New HashSet(Of String)
+            Dim peaks As String = ""
+            Using ticker As New Ticker(Sub(n)
+                                           positions.Add(form.lblLVDTPos.Text)
+                                           If n = 40 Then
+                                               peaks = form.lblPeakPlus.Text & " " & form.lblPeakMinus.Text
+                                               form.btnResetPlus.PerformClick()
+                                               form.btnResetMinus.PerformClick()
+                                               peaks &= " / " & form.lblPeakPlus.Text & " " & form.lblPeakMinus.Text
+                                           End If
+                                           If n = 45 Then form.btnMonStop.PerformClick()
+                                       End Sub)
+                form.btnMonStart.PerformClick()
+                Assert.InRange(ticker.Count, 45, 47)
+            End Using
+            Assert.True(positions.Count > 10)
+            Assert.Matches("^\d\d\.\d\d -\d\d\.\d\d / 00\.00 -00\.00$", peaks)
+            Assert.NotEqual("00.00 -00.00 / 00.00 -00.00", peaks)
+            Assert.NotEqual("00.0", form.lblTemperature.Text)
+            Dim words As Integer() = form.lblMonData.Text.Trim().Split(":"c).Select(Function(w) Convert.ToInt32(w, 16)).ToArray()
+            Assert.Equal(Format(Int(words(0) * 0.1221), "000").Insert(1, "."), form.lblLVDTPos.Text)
+            Assert.Equal((words(1) - 2048).ToString(), form.lblZeroOS.Text)
+            Assert.Equal(words(11).ToString(), form.lblAbsPos.Text)
+            Assert.True(form.btnMonStart.Enabled)
+            Assert.Equal(Color.Red, form.lblLiteStop.BackColor)
+
+            Using ticker As New Ticker(Sub(n)
+                                           If n = 5 Then form.TabControl1.SelectedTab = form.tpgFault
+                                           If n = 50 Then form.btnMonStop.PerformClick()
+                                       End Sub)
+                form.TabControl1.SelectedTab = form.tpgMonDrive
+                form.btnMonStart.PerformClick()
+                Assert.InRange(ticker.Count, 5, 20)
+            End Using
+            Assert.False(form.srlPort.IsOpen)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' The drive's fault history shows; the reset writes the present date and zero counters, and
+    ' the re-read that follows shows them. One prompt each.
+    <Fact>
+    Public Sub FaultOccurrenceReadAndReset()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.TabControl1.SelectedTab = form.tpgFault
+            Using boxes As New Dialogs(DialogResult.Yes)
+                form.btnReadFaultOc.PerformClick()
+                Assert.Equal("Thursday  March 12, 2026 14:07", form.lblDate.Text & " " & form.lblTime.Text)
+                Assert.Equal({"3", "0", "1", "0", "2", "0", "0", "5", "1"}, Counters(form))
+                Dim before As DateTime = DateTime.Now
+                form.btnResetFaultOc.PerformClick()
+                Dim after As DateTime = DateTime.Now
+                Assert.Contains(form.lblDate.Text & " " & form.lblTime.Text,
+                    {before, after}.Select(Function(d) d.ToString("dddd  MMMM d, yyyy HH:mm", Globalization.CultureInfo.InvariantCulture)))
+                Assert.Equal(Enumerable.Repeat("0", 9), Counters(form))
+                Assert.Equal({"Fault occurence", "Fault occurence"}, boxes.Titles)
+                Assert.True(form.mnuIDPrompt.Checked)
+            End Using
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' The LVDT capture is taken only while its high byte is at most &H0F (12 bits); a larger one
+    ' is reported as a blank register and the control keeps its value.
+    <Fact>
+    Public Sub LvdtReadTakesTwelveBitsOnly()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            For Each extend As Integer In {4104, 4095}
+                form.TabControl1.SelectedTab = form.tpgHoming
+                form.hsbPositionExt.Value = extend
+                form.btnSendPosExt.PerformClick()
+                form.TabControl1.SelectedTab = form.tpgMonDrive
+                Dim shown As String = Format(Int(extend * 0.1221), "000").Insert(1, ".")
+                Using ticker As New Ticker(Sub(n) If form.lblLVDTPos.Text = shown Or n = 300 Then form.btnMonStop.PerformClick())
+                    form.btnMonStart.PerformClick()
+                End Using
+                form.TabControl1.SelectedTab = form.tpgHoming
+                form.hsbPositionExt.Value = 1000
+                Using boxes As New Dialogs(DialogResult.OK)
+                    form.btnReadLVDTExt.PerformClick()
+                    Assert.Equal(If(extend > 4095, {"Extend/retract position"}, {}), boxes.Titles)
+                    Assert.Equal(If(extend > 4095, 1000, extend), form.hsbPositionExt.Value)
+                End Using
+            Next
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' One short reply ends monitoring: no drive has ID 07, so only the line's echo comes back.
+    <Fact>
+    Public Sub MonitorStopsOnAShortReply()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.TabControl1.SelectedTab = form.tpgMonDrive
+            form.txtIDNumber.Text = "07"
+            Using boxes As New Dialogs(DialogResult.OK), ticker As New Ticker(Sub(n) If n = 100 Then form.btnMonStop.PerformClick())
+                form.btnMonStart.PerformClick()
+                Assert.Equal({"Read Error"}, boxes.Titles)
+                Assert.True(ticker.Count < 100)
+            End Using
+            Assert.True(form.btnMonStart.Enabled)
+            Assert.Equal(Color.Red, form.lblLiteStop.BackColor)
+            Assert.False(form.srlPort.IsOpen)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' The scan lists only IDs that answer (on the echoing line every poll comes back), the first
+    ' found becomes the current ID, and a new scan starts from an empty list.
+    <Fact>
+    Public Sub ScanListsOnlyTheDrivesThatAnswer()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            form.TabControl1.SelectedTab = form.tpgUDLoad
+            Dim found As String = ""
+            Using ticker As New Ticker(Sub(n)
+                                           If form.lstDriveID.Items.Count > 0 Then found = form.lstDriveID.Items(0).ToString()
+                                           If found <> "" And form.txtIDNumber.Text <> found Then form.btnScanStop.PerformClick()
+                                       End Sub)
+                form.btnScanStart.PerformClick()
+            End Using
+            Assert.Equal({found}, form.lstDriveID.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            Assert.Equal("1", form.lblNumFound.Text)
+            Assert.Equal(found, form.txtIDNumber.Text)
+            Using ticker As New Ticker(Sub(n) form.btnScanStop.PerformClick())
+                form.btnScanStart.PerformClick()
+            End Using
+            Assert.Empty(form.lstDriveID.Items)
+            Assert.Equal("", form.lblNumFound.Text)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Function Counters(ByVal form As fclsFormMain) As String()
+        Return form.lstFaultOc.Items.Cast(Of Object).Select(Function(i) i.ToString().Split(" "c).Last()).ToArray()
+    End Function
+End Class
+
+' Runs an action on each tick of a 20 ms timer while a job loops on the UI thread (the monitor
+' and the scan pump messages between polls), as a user's clicks arrive then.
+Class Ticker
+    Implements IDisposable
+
+    Public Count As Integer
+    Private ReadOnly mAction As Action(Of Integer)
+    Private WithEvents mTimer As New Timer With {.Interval = 20}
+
+    Sub New(ByVal action As Action(Of Integer))
+        mAction = action
+        mTimer.Start()
+    End Sub
+
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        Count += 1
+        mAction(Count)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+    End Sub
+End Class
