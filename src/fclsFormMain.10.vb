@@ -429,6 +429,7 @@ Partial Public Class fclsFormMain
 
             gblnOkCRC = False
             gblnWaiting = True
+            gblnVersionS = True ' the ack is an S reply: DataReceived CRC-checks it only under this flag
 
             abCommand(1) = &H10
             abCommand(2) = &H0

@@ -92,6 +92,7 @@ Partial Public Class fclsFormMain
                     bytTxArray(2) = Convert.ToByte(Chr(72))
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
+                    gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
                     gbytEcho = 0
                     If mnuRS232.Checked = True Then
                         gbytEcho = 4
@@ -203,6 +204,7 @@ Partial Public Class fclsFormMain
                     bytTxArray(2) = Convert.ToByte(Chr(76))
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
+                    gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
                     gbytEcho = 0
                     If mnuRS232.Checked = True Then
                         gbytEcho = 4
@@ -605,6 +607,7 @@ Partial Public Class fclsFormMain
                     bytTxArray(2) = Convert.ToByte(Chr(83))
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
+                    gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
                     gbytEcho = 0
                     If mnuRS232.Checked = True Then
                         gbytEcho = 4

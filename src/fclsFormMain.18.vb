@@ -238,6 +238,7 @@ Partial Public Class fclsFormMain
                     Next lngI
 
                 Case "R"
+                    gblnVersionS = False                            'R replies are not CRC-checked (DataReceived)
                     gbytEcho = 0                                    'no echo expected
                     ' The 4 echoed bytes are the 4 command bytes sent below.
                     If mnuRS232.Checked Then gbytEcho = 4           'RS232 connection: echo expected

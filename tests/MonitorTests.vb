@@ -6,6 +6,99 @@ Imports Xunit
 ' reference, single-value sends by label double-click, the monitor, the scan and fault occurrence.
 Public Class MonitorTests
 
+    <Fact>
+    Public Sub PositionsAndReferenceWithAutoDetect()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            PositionsAndReference(form)
+            Assert.True(form.optVersionS.Checked)
+            ChoosePort(form, "COM2")
+            PositionsAndReference(form)
+            Assert.True(form.optVersionR.Checked)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' With auto-detect off the user picks family and line type; S first, then R in the same session.
+    <Fact>
+    Public Sub PositionsAndReferenceWithoutAutoDetect()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            PositionsAndReference(form)
+            ChoosePort(form, "COM2")
+            form.mnuRS485.PerformClick()
+            form.optVersionR.PerformClick()
+            PositionsAndReference(form)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' Reads the stored positions, captures the LVDT position into them and reads them again, sends
+    ' new ones and reads them back, then sends the command reference and reads it back.
+    Private Shared Sub PositionsAndReference(ByVal form As fclsFormMain)
+        Using boxes As New Dialogs(DialogResult.OK)
+            form.TabControl1.SelectedTab = form.tpgHoming
+            For Each read As Button In {form.btnReadPosExt, form.btnReadPosRet}
+                Dim stored As HScrollBar = If(read Is form.btnReadPosExt, form.hsbPositionExt, form.hsbPositionRet)
+                stored.Value = 0
+                read.PerformClick()
+                Assert.NotEqual(0, stored.Value)
+                If read Is form.btnReadPosExt Then form.btnReadLVDTExt.PerformClick() Else form.btnReadLVDTRet.PerformClick()
+                Dim captured As Integer = stored.Value
+                stored.Value = 0
+                read.PerformClick()
+                Assert.Equal(captured, stored.Value)
+            Next
+
+            form.hsbPositionExt.Value = 3500
+            form.btnSendPosExt.PerformClick()
+            form.hsbPositionRet.Value = 600
+            form.btnSendPosRet.PerformClick()
+            form.hsbPositionExt.Value = 0
+            form.hsbPositionRet.Value = 0
+            form.btnReadPosExt.PerformClick()
+            form.btnReadPosRet.PerformClick()
+            Assert.Equal({3500, 600}, {form.hsbPositionExt.Value, form.hsbPositionRet.Value})
+
+            form.TabControl1.SelectedTab = form.tpgCommand
+            form.hsbPositionSer.Value = 2000
+            form.btnSendRefSource.PerformClick()
+            form.hsbPositionSer.Value = 3000
+            form.btnReadRefSource.PerformClick()
+            Assert.Equal(2000, form.hsbPositionSer.Value)
+            Assert.Empty(boxes.Titles)
+        End Using
+    End Sub
+
+    ' A changed value goes out on its own when its highlighted label is double-clicked; an upload
+    ' then brings it back from the drive. S right after the program starts, then R.
+    <Fact>
+    Public Sub LabelDoubleClickSendsOneValue()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            Using boxes As New Dialogs(DialogResult.Yes)
+                For Each port As String In {"COM1", "COM2"}
+                    ChoosePort(form, port)
+                    If port = "COM2" Then Upload(form)
+                    form.TabControl1.SelectedTab = form.tpgTuning
+                    form.hsbGainProp.Value = If(port = "COM1", 77, 66)
+                    Assert.Equal(Color.Yellow, form.lblGainProp.BackColor)
+                    DoubleClick(form.lblGainProp)
+                    Assert.Equal(Color.White, form.lblGainProp.BackColor)
+                    form.hsbGainProp.Value = 1
+                    Upload(form)
+                    Assert.Equal(If(port = "COM1", 77, 66), form.hsbGainProp.Value)
+                Next
+                Assert.Equal({"Upload Data", "Upload Data", "Upload Data"}, boxes.Titles)
+            End Using
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     ' The monitor polls until Stop or until the user leaves its tab; its labels decode the live
     ' words it shows, and the peak buttons clear the peaks.
     <Fact>
@@ -54,6 +147,42 @@ Public Class MonitorTests
                 Assert.InRange(ticker.Count, 5, 20)
             End Using
             Assert.False(form.srlPort.IsOpen)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    ' The scan (auto-detect off) on each port, stopped once it has found the drive there; a
+    ' double-click on the found ID selects it, and a job then reaches the drive at that ID.
+    <Fact>
+    Public Sub ScanFindsTheDriveOnEachPort()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            For Each port As String In {"COM1", "COM2"}
+                ChoosePort(form, port)
+                If port = "COM2" Then
+                    form.mnuRS485.PerformClick()
+                    form.optVersionR.PerformClick()
+                End If
+                form.TabControl1.SelectedTab = form.tpgUDLoad
+                Using ticker As New Ticker(Sub(n) If form.lstDriveID.Items.Count > 0 Then form.btnScanStop.PerformClick())
+                    form.btnScanStart.PerformClick()
+                End Using
+                Assert.Equal(1, form.lstDriveID.Items.Count)
+                Assert.Equal("1", form.lblNumFound.Text)
+                form.txtIDNumber.Text = "0E"
+                form.lstDriveID.SelectedIndex = 0
+                DoubleClick(form.lstDriveID)
+                Assert.Equal(form.lstDriveID.Items(0).ToString(), form.txtIDNumber.Text)
+                Using boxes As New Dialogs(DialogResult.OK)
+                    form.TabControl1.SelectedTab = form.tpgHoming
+                    form.hsbPositionExt.Value = 0
+                    form.btnReadPosExt.PerformClick()
+                    Assert.Empty(boxes.Titles)
+                    Assert.NotEqual(0, form.hsbPositionExt.Value)
+                End Using
+            Next
         Finally
             form.Dispose()
         End Try
@@ -164,6 +293,27 @@ Public Class MonitorTests
     Private Shared Function Counters(ByVal form As fclsFormMain) As String()
         Return form.lstFaultOc.Items.Cast(Of Object).Select(Function(i) i.ToString().Split(" "c).Last()).ToArray()
     End Function
+
+    Private Shared Sub Upload(ByVal form As fclsFormMain)
+        form.TabControl1.SelectedTab = form.tpgUDLoad
+        form.btnRead.PerformClick()
+    End Sub
+
+    ' The port menu as a user picks from it.
+    Private Shared Sub ChoosePort(ByVal form As fclsFormMain, ByVal name As String)
+        form.mnuComm.ShowDropDown()
+        form.mnuPortSet.ShowDropDown()
+        Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
+        item.Select()
+        item.PerformClick()
+    End Sub
+
+    ' A Label or ListBox has no PerformClick: raise its DoubleClick as a user's double-click does.
+    Private Shared Sub DoubleClick(ByVal c As Control)
+        GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+
 End Class
 
 ' Runs an action on each tick of a 20 ms timer while a job loops on the UI thread (the monitor
