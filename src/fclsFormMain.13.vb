@@ -591,13 +591,13 @@ Partial Public Class fclsFormMain
 
                     OmniRead(bytFunc, bytD, strRcvd)
                     ' An empty reply ends the click with no message and leaves the slider
-                    ' unchanged.
-                    If strRcvd = "" Then Exit Sub
+                    ' unchanged. Length, as Option Compare Text takes the bytes 00 00 for "".
+                    If strRcvd.Length = 0 Then Exit Sub
                     ' S returns the value as two binary bytes from offset 0, high byte first.
                     bytValueH = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strRcvd.Substring(0, 1))
                     bytValueL = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strRcvd.Substring(1, 1))
                     bytValH = bytValueH(0) * 256 + bytValueL(0)
-                    hsbPositionSer.Value = bytValueH(0) * 256 + bytValueL(0)
+                    hsbPositionSer.Value = If(optFollow420.Checked And bytValH = 0, 818, bytValH) ' 818 is sent as 0
                     lblPositionSer.BackColor = Color.White
 
                 Case "R"

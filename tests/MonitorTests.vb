@@ -242,6 +242,34 @@ Public Class MonitorTests
         End Try
     End Sub
 
+    ' In 4-20 mA mode the reference's lowest value, 818, goes to the drive as 0, and 0 reads back
+    ' as 818; both families.
+    <Fact>
+    Public Sub ReferenceOf818TravelsAsZero()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            form.mnuAutoDetect.PerformClick()
+            Using boxes As New Dialogs(DialogResult.OK)
+                For Each port As String In {"COM1", "COM2"}
+                    ChoosePort(form, port)
+                    If port = "COM2" Then
+                        form.mnuRS485.PerformClick()
+                        form.optVersionR.PerformClick()
+                    End If
+                    form.TabControl1.SelectedTab = form.tpgCommand
+                    form.hsbPositionSer.Value = 818
+                    form.btnSendRefSource.PerformClick()
+                    form.hsbPositionSer.Value = 2000
+                    form.btnReadRefSource.PerformClick()
+                    Assert.Equal(818, form.hsbPositionSer.Value)
+                Next
+                Assert.Empty(boxes.Titles)
+            End Using
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
     ' One short reply ends monitoring: no drive has ID 07, so only the line's echo comes back.
     <Fact>
     Public Sub MonitorStopsOnAShortReply()
@@ -312,7 +340,6 @@ Public Class MonitorTests
     Private Shared Sub DoubleClick(ByVal c As Control)
         GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
-
 
 End Class
 
