@@ -28,8 +28,6 @@ Public Class MonitorTests
             form.mnuAutoDetect.PerformClick()
             PositionsAndReference(form)
             ChoosePort(form, "COM2")
-            form.mnuRS485.PerformClick()
-            form.optVersionR.PerformClick()
             PositionsAndReference(form)
         Finally
             form.Dispose()
@@ -161,10 +159,6 @@ Public Class MonitorTests
             form.mnuAutoDetect.PerformClick()
             For Each port As String In {"COM1", "COM2"}
                 ChoosePort(form, port)
-                If port = "COM2" Then
-                    form.mnuRS485.PerformClick()
-                    form.optVersionR.PerformClick()
-                End If
                 form.TabControl1.SelectedTab = form.tpgUDLoad
                 Using ticker As New Ticker(Sub(n) If form.lstDriveID.Items.Count > 0 Then form.btnScanStop.PerformClick())
                     form.btnScanStart.PerformClick()
@@ -252,10 +246,6 @@ Public Class MonitorTests
             Using boxes As New Dialogs(DialogResult.OK)
                 For Each port As String In {"COM1", "COM2"}
                     ChoosePort(form, port)
-                    If port = "COM2" Then
-                        form.mnuRS485.PerformClick()
-                        form.optVersionR.PerformClick()
-                    End If
                     form.TabControl1.SelectedTab = form.tpgCommand
                     form.hsbPositionSer.Value = 818
                     form.btnSendRefSource.PerformClick()
@@ -327,13 +317,18 @@ Public Class MonitorTests
         form.btnRead.PerformClick()
     End Sub
 
-    ' The port menu as a user picks from it.
+    ' The port menu as a user picks from it; with auto-detect off the user also picks COM2's line
+    ' (RS485) and family (R).
     Private Shared Sub ChoosePort(ByVal form As fclsFormMain, ByVal name As String)
         form.mnuComm.ShowDropDown()
         form.mnuPortSet.ShowDropDown()
         Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
         item.Select()
         item.PerformClick()
+        If name = "COM2" And Not form.mnuAutoDetect.Checked Then
+            form.mnuRS485.PerformClick()
+            form.optVersionR.PerformClick()
+        End If
     End Sub
 
     ' A Label or ListBox has no PerformClick: raise its DoubleClick as a user's double-click does.
