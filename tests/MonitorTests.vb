@@ -208,30 +208,26 @@ Public Class MonitorTests
     End Sub
 
     ' The LVDT capture is taken only while its high byte is at most &H0F (12 bits); a larger one
-    ' is reported as a blank register and the control keeps its value.
+    ' (a reading past the LVDT's range, set here on the stand-in's actuator) is reported as a
+    ' blank register and the control keeps its value.
     <Fact>
     Public Sub LvdtReadTakesTwelveBitsOnly()
+        Dim lvdt As SimulatedActuator = CType(GetType(DriveStandIn).GetField("Actuator", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(DriveStandIn.OnPort("COM1")), SimulatedActuator)
         Dim form As fclsFormMain = TestForm.Start()
         Try
             form.mnuAutoDetect.PerformClick()
-            For Each extend As Integer In {4104, 4095}
-                form.TabControl1.SelectedTab = form.tpgHoming
-                form.hsbPositionExt.Value = extend
-                form.btnSendPosExt.PerformClick()
-                form.TabControl1.SelectedTab = form.tpgMonDrive
-                Dim shown As String = Format(Int(extend * 0.1221), "000").Insert(1, ".")
-                Using ticker As New Ticker(Sub(n) If form.lblLVDTPos.Text = shown Or n = 300 Then form.btnMonStop.PerformClick())
-                    form.btnMonStart.PerformClick()
-                End Using
-                form.TabControl1.SelectedTab = form.tpgHoming
+            form.TabControl1.SelectedTab = form.tpgHoming
+            For Each reading As Integer In {4104, 4095}
+                lvdt.Position = reading : lvdt.Target = reading
                 form.hsbPositionExt.Value = 1000
                 Using boxes As New Dialogs(DialogResult.OK)
                     form.btnReadLVDTExt.PerformClick()
-                    Assert.Equal(If(extend > 4095, {"Extend/retract position"}, {}), boxes.Titles)
-                    Assert.Equal(If(extend > 4095, 1000, extend), form.hsbPositionExt.Value)
+                    Assert.Equal(If(reading > 4095, {"Extend/retract position"}, {}), boxes.Titles)
+                    Assert.Equal(If(reading > 4095, 1000, reading), form.hsbPositionExt.Value)
                 End Using
             Next
         Finally
+            lvdt.Position = 2048 : lvdt.Target = 3686
             form.Dispose()
         End Try
     End Sub
