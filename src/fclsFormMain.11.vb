@@ -66,6 +66,7 @@ Partial Public Class fclsFormMain
 
             txtComments.Text = strComment
             optVersionR.Checked = True
+            optVersionR.PerformClick()
 
 
             sngTemp = Val(strFileSV2(2).Substring(10, 2))
@@ -163,8 +164,10 @@ Partial Public Class fclsFormMain
 
             If (strBitEval.Substring(1, 1)) = "1" Then
                 optFollow10v.Checked = True
+                optFollow10v.PerformClick()
             Else
                 optFollow420.Checked = True
+                optFollow420.PerformClick()
             End If
 
 

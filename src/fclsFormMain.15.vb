@@ -856,9 +856,10 @@ Partial Public Class fclsFormMain
     Private Sub mnuDefault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDefault.Click
 
         DefaultScreen()
-        ' Raises txtStroke's LostFocus event as if the user had left the box, so its handlers run
-        ' on the default values.
-        Me.InvokeLostFocus(txtStroke, e)
+        ' Runs the stroke box's Leave rescaling and raises txtLead's LostFocus event, as if the user
+        ' had left both boxes, so positions and speeds are rescaled to the default values.
+        ScaleAll()
+        Me.InvokeLostFocus(txtLead, e)
 
         'reset colors
         ResetColor()
@@ -1007,8 +1008,6 @@ Partial Public Class fclsFormMain
 
                 End If
 
-            End If
-
             'rescale all trackbars on the screen
             Me.InvokeLostFocus(txtLead, e)
 
@@ -1023,6 +1022,7 @@ Partial Public Class fclsFormMain
             End With
 
             gblnSaved = True
+            End If
 
         Catch objException As Exception 'Handle errors
 
@@ -1151,15 +1151,14 @@ Partial Public Class fclsFormMain
                 'reset file number
                 FileSystem.FileClose(2)
 
-            End If
-
             'update markers
             gblnSaved = True
-            ' An exception before this line skips the reset, so the flag stays True.
-            gblnFileSave = False
 
             'update status bar message
             lblMainStatus.Text = " File save successful."
+            End If
+            ' An exception before this line skips the reset, so the flag stays True.
+            gblnFileSave = False
 
         Catch objException As Exception 'Handle errors
 

@@ -445,8 +445,8 @@ Partial Public Class fclsFormMain
                     Me.mnuHyphen1.Visible = True
             End Select
 
-            ' Mid is 1-based, so this is the character at index 6.
-            Me.gstrTimes = Mid(Me.gstrOption, 7, 1)
+            ' Mid is 1-based, so this is the character at index 7, the digit after "OPTION=".
+            Me.gstrTimes = Mid(Me.gstrOption, 8, 1)
 
             ' An error inside this loop, such as an item that is not a ToolStripMenuItem, ends the
             ' loop silently and the rest of InitRead still runs.
@@ -592,13 +592,13 @@ Partial Public Class fclsFormMain
             Me.hsbGainIntg.Maximum = 264
             Me.hsbGainProp.Maximum = 264
 
+            ' An offset outside plus or minus 50, left over from the wider "S" range, is reset to
+            ' 0 before the range narrows (narrowing first clamps it to 50 under Mono).
+            If (Me.hsbOffset.Value > 50 Or Me.hsbOffset.Value < -50) Then Me.hsbOffset.Value = 0
             With Me.hsbOffset
                 .Minimum = -50
                 .Maximum = 59
             End With
-            ' An offset outside plus or minus 50, left over from the wider "S" range, is reset to
-            ' 0.
-            If (Me.hsbOffset.Value > 50 Or Me.hsbOffset.Value < -50) Then Me.hsbOffset.Value = 0
 
         ElseIf strVersion = "S" Then
             ' "S" uses the 15-bit range times 8, and 26208 is 3276 * 8.
