@@ -1002,6 +1002,9 @@ Partial Public Class fclsFormMain
                     strAscii = Encoding.GetEncoding(gstrEncoding).GetChars(bytConvert)
 
                     'read data
+                    ' The ranges of the file's version (gstrVersion) must be in force before its
+                    ' values load; those of the version shown before would reject them.
+                    ScaleFactor()
                     Call DataOpen2(strAscii)
                     ' Runs after DataOpen2 so the scaling uses the values just loaded.
                     ScaleAll()

@@ -293,6 +293,19 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub AnSFileOpensWithTheSRangesAfterAnRFile()
+        Dim form As fclsFormMain = TestForm.Start()
+        Try
+            Open(form, Path.Combine(form.g_AppFolder, "old.dat"), OldFormat("13", "0000"))
+            Open(form, Path.Combine(form.g_AppFolder, "s.dat"), Example.Replace("""007B", """012C").Replace("""3R""", """3S"""))
+            Assert.Equal({300, 520}, {form.hsbGainProp.Value, form.hsbGainProp.Maximum})
+            Assert.True(form.optVersionS.Checked)
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IniOptionsAreReadAndWrittenBack()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "TordaTec.Tests", Guid.NewGuid().ToString("N"))
         Dim ini As String() = {"""Maker""", """www.maker.example""", """COMPORT=COM2""", """LINETYPE=1""", """OPTION=2XRD"""}
@@ -408,13 +421,14 @@ End Class
 ' Answers the modal boxes as Dialogs does, except that an OK answer to a box with an accept button
 ' presses that button as a user would: Mono's file dialogs give OK only through their Save/Open
 ' button, which takes the FileName the test has set. The press is posted, so that a box it opens
-' (the create prompt) is answered by a later tick.
+' (the create prompt) is answered by a later tick. A box counts as answered while it stays shown,
+' since a file dialog shown again keeps its last DialogResult.
 Class FileDialogs
     Implements IDisposable
 
     Public ReadOnly Titles As New List(Of String)
     Private ReadOnly mAnswers As DialogResult()
-    Private mPressed As Form
+    Private ReadOnly mAnswered As New List(Of Form)
     Private WithEvents mTimer As New Timer With {.Interval = 20}
 
     Sub New(ByVal ParamArray answers As DialogResult())
@@ -423,13 +437,13 @@ Class FileDialogs
     End Sub
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        If mPressed IsNot Nothing AndAlso Not mPressed.Visible Then mPressed = Nothing
+        mAnswered.RemoveAll(Function(box) Not box.Visible)
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If box.Modal AndAlso box.DialogResult = DialogResult.None AndAlso box IsNot mPressed Then
+            If box.Modal AndAlso box.Visible AndAlso Not mAnswered.Contains(box) Then
+                mAnswered.Add(box)
                 Titles.Add(box.Text)
                 Dim answer As DialogResult = mAnswers(Math.Min(Titles.Count, mAnswers.Length) - 1)
                 If answer = DialogResult.OK AndAlso box.AcceptButton IsNot Nothing Then
-                    mPressed = box
                     box.BeginInvoke(New Action(AddressOf box.AcceptButton.PerformClick))
                 Else
                     box.DialogResult = answer
