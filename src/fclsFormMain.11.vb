@@ -334,7 +334,8 @@ Partial Public Class fclsFormMain
             Call ResetColor()
 
         Catch eFile As Exception
-            FileErrTrap()
+            ' Passed on to mnuOpen, whose Catch shows it, so that no success is reported.
+            Throw
         End Try
 
     End Sub

@@ -357,13 +357,17 @@ Public Class FileTests
     Public Sub AFileErrorStopsTheOpenWithoutReportingSuccess()
         Dim form As fclsFormMain = TestForm.Start()
         Try
-            File.WriteAllText(Path.Combine(form.g_AppFolder, "short.dat"), "ab" & vbCrLf)
-            form.dlgOpenFile.FileName = Path.Combine(form.g_AppFolder, "short.dat")
-            Using boxes As New FileDialogs(DialogResult.OK)
-                form.mnuOpen.PerformClick()
-                Assert.Equal({"Load Setup", "File Error"}, boxes.Titles)
-            End Using
-            Assert.Equal(" Displaying default values.", form.lblMainStatus.Text)
+            ' A first line too short for the "par" check; an old file whose deadband (record 12)
+            ' is past the slider's range.
+            For Each text As String In {"ab" & vbCrLf, OldFormat("13", "0000").Replace("par12     20", "par12     50")}
+                File.WriteAllText(Path.Combine(form.g_AppFolder, "bad.dat"), text)
+                form.dlgOpenFile.FileName = Path.Combine(form.g_AppFolder, "bad.dat")
+                Using boxes As New FileDialogs(DialogResult.OK)
+                    form.mnuOpen.PerformClick()
+                    Assert.Equal({"Load Setup", "File Error"}, boxes.Titles)
+                End Using
+                Assert.NotEqual(" File read successful.", form.lblMainStatus.Text)
+            Next
         Finally
             form.Dispose()
         End Try
