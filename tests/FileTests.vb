@@ -46,7 +46,9 @@ Public Class FileTests
         Return form
     End Function
 
-    Private Shared Sub Open(ByVal form As fclsFormMain, ByVal file As String, ByVal text As String)
+    ' Opens a file of the given text from the form's settings folder.
+    Private Shared Sub Open(ByVal form As fclsFormMain, ByVal name As String, ByVal text As String)
+        Dim file As String = Path.Combine(form.g_AppFolder, name)
         IO.File.WriteAllText(file, text)
         form.dlgOpenFile.FileName = file
         Using boxes As New FileDialogs(DialogResult.OK)
@@ -55,8 +57,9 @@ Public Class FileTests
         End Using
     End Sub
 
-    Private Shared Sub Save(ByVal form As fclsFormMain, ByVal file As String)
-        form.dlgSaveFile.FileName = file
+    ' Saves to the form's settings folder; a new file brings the create prompt.
+    Private Shared Sub Save(ByVal form As fclsFormMain, ByVal name As String)
+        form.dlgSaveFile.FileName = Path.Combine(form.g_AppFolder, name)
         Using boxes As New FileDialogs(DialogResult.OK)
             form.mnuSave.PerformClick()
             Assert.Equal({"Save Setup", "Save"}, boxes.Titles)
@@ -68,10 +71,9 @@ Public Class FileTests
         Dim form As fclsFormMain = TestForm.Start()
         Try
             form.txtComments.Text = "Saved, with a comma"
-            Dim file As String = Path.Combine(form.g_AppFolder, "saved.dat")
-            Save(form, file)
+            Save(form, "saved.dat")
             Assert.Equal({"""0050001E00000400000007FFFFFF0000014D03210008000304000000007B00CD000200CD00E30400002400000FFF0333000A07FF0FFF44444444000000000006000000C8000303330CCC""",
-                          """8""", """99""", """??S""", """Saved, with a comma"""}, IO.File.ReadAllLines(file))
+                          """8""", """99""", """??S""", """Saved, with a comma"""}, IO.File.ReadAllLines(form.dlgSaveFile.FileName))
             Assert.Equal(" File save successful.", form.lblMainStatus.Text)
             Assert.True(form.gblnSaved)
         Finally
@@ -83,7 +85,7 @@ Public Class FileTests
     Public Sub OpenShowsTheFileOnTheScreen()
         Dim form As fclsFormMain = TestForm.Start()
         Try
-            Open(form, Path.Combine(form.g_AppFolder, "example.dat"), Example)
+            Open(form, "example.dat", Example)
             Assert.Equal({123, 45, 6, 1500, -5, -300, 4, 2000, 40, 400, 500, 1400, 600, 3000, 1000, 3000, 100, 55, 1234, 2222, 2048, 150, 1000, 3000},
                          {form.hsbGainProp, form.hsbGainIntg, form.hsbGainDerv, form.hsbCurrentPeak, form.hsbOffset, form.hsbOffsetHome, form.hsbGainScale,
                           form.hsbSpdExt, form.hsbDeadband, form.hsbSpdHome, form.hsbCurrentHome, form.hsbCurrentSeat, form.hsbSpdMoveLOR, form.hsbSpdRet,
@@ -105,7 +107,7 @@ Public Class FileTests
     Public Sub OpenReadsTheOldParFormat()
         Dim form As fclsFormMain = TestForm.Start()
         Try
-            Open(form, Path.Combine(form.g_AppFolder, "old.dat"), OldFormat("13", "0000"))
+            Open(form, "old.dat", OldFormat("13", "0000"))
             Assert.Equal({1034, 26, 1241, 120, 40, 5, 414, 620, 41, 52, 517, 1551, 750, 827, 256, 3840, 818, 1024, 3072, -200, 1024, 32, 2048, 409},
                          {form.hsbSpdExt, form.hsbGainScale, form.hsbCurrentPeak, form.hsbGainProp, form.hsbGainIntg, form.hsbGainDerv, form.hsbSpdHome,
                           form.hsbCurrentHome, form.hsbOffset, form.hsbDeadband, form.hsbSpdMoveLOR, form.hsbSpdRet, form.hsbAccel, form.hsbCurrentSeat,
@@ -267,7 +269,7 @@ Public Class FileTests
             form.lblVersion.Text = "3"
             form.txtComments.Text = "round trip"
             Dim changed As List(Of String) = Screen(form)
-            Save(form, Path.Combine(form.g_AppFolder, "changed.dat"))
+            Save(form, "changed.dat")
             form.mnuDefault.PerformClick()
             form.dlgOpenFile.FileName = form.dlgSaveFile.FileName
             Using boxes As New FileDialogs(DialogResult.OK)
@@ -283,7 +285,7 @@ Public Class FileTests
     Public Sub OldTenVoltFileLoadsWholly()
         Dim form As fclsFormMain = TestForm.Start()
         Try
-            Open(form, Path.Combine(form.g_AppFolder, "old10v.dat"), OldFormat("53", "0100"))
+            Open(form, "old10v.dat", OldFormat("53", "0100"))
             Assert.True(form.optFollow10v.Checked)
             Assert.Equal({100, 1024, 409}, {form.hsbPositionSer.Value, form.hsbPositionEmg.Value, form.hsbFaultDelay.Value})
             Assert.Equal(" File read successful.", form.lblMainStatus.Text)
@@ -296,8 +298,8 @@ Public Class FileTests
     Public Sub AnSFileOpensWithTheSRangesAfterAnRFile()
         Dim form As fclsFormMain = TestForm.Start()
         Try
-            Open(form, Path.Combine(form.g_AppFolder, "old.dat"), OldFormat("13", "0000"))
-            Open(form, Path.Combine(form.g_AppFolder, "s.dat"), Example.Replace("""007B", """012C").Replace("""3R""", """3S"""))
+            Open(form, "old.dat", OldFormat("13", "0000"))
+            Open(form, "s.dat", Example.Replace("""007B", """012C").Replace("""3R""", """3S"""))
             Assert.Equal({300, 520}, {form.hsbGainProp.Value, form.hsbGainProp.Maximum})
             Assert.True(form.optVersionS.Checked)
         Finally
@@ -316,7 +318,7 @@ Public Class FileTests
             Assert.True(form.mnuDuplex.Available AndAlso form.mnuRS485.Checked)
             Assert.Equal({"2", "COM2"}, {form.gstrTimes, form.srlPort.PortName})
             ' Model 8 with OPTION digit 2 saves the high-resolution bit (64) in byte 21.
-            Save(form, Path.Combine(folder, "hires.dat"))
+            Save(form, "hires.dat")
             Assert.Equal("48", File.ReadAllLines(Path.Combine(folder, "hires.dat"))(0).Substring(1 + 42, 2))
             form.mnuRS485.PerformClick()
             Assert.Equal(ini, File.ReadAllLines(Path.Combine(folder, "CUSTOMER.INI")))
