@@ -856,9 +856,10 @@ Partial Public Class fclsFormMain
     Private Sub mnuDefault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDefault.Click
 
         DefaultScreen()
-        ' Raises txtStroke's LostFocus event as if the user had left the box, so its handlers run
-        ' on the default values.
-        Me.InvokeLostFocus(txtStroke, e)
+        ' Runs the stroke box's Leave rescaling and raises txtLead's LostFocus event, as if the user
+        ' had left both boxes, so positions and speeds are rescaled to the default values.
+        ScaleAll()
+        Me.InvokeLostFocus(txtLead, e)
 
         'reset colors
         ResetColor()
@@ -1001,13 +1002,14 @@ Partial Public Class fclsFormMain
                     strAscii = Encoding.GetEncoding(gstrEncoding).GetChars(bytConvert)
 
                     'read data
+                    ' The ranges of the file's version (gstrVersion) must be in force before its
+                    ' values load; those of the version shown before would reject them.
+                    ScaleFactor()
                     Call DataOpen2(strAscii)
                     ' Runs after DataOpen2 so the scaling uses the values just loaded.
                     ScaleAll()
 
                 End If
-
-            End If
 
             'rescale all trackbars on the screen
             Me.InvokeLostFocus(txtLead, e)
@@ -1023,6 +1025,7 @@ Partial Public Class fclsFormMain
             End With
 
             gblnSaved = True
+            End If
 
         Catch objException As Exception 'Handle errors
 
@@ -1151,15 +1154,14 @@ Partial Public Class fclsFormMain
                 'reset file number
                 FileSystem.FileClose(2)
 
-            End If
-
             'update markers
             gblnSaved = True
-            ' An exception before this line skips the reset, so the flag stays True.
-            gblnFileSave = False
 
             'update status bar message
             lblMainStatus.Text = " File save successful."
+            End If
+            ' An exception before this line skips the reset, so the flag stays True.
+            gblnFileSave = False
 
         Catch objException As Exception 'Handle errors
 
