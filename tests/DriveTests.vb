@@ -11,7 +11,7 @@ Public Class DriveTests
     Public Sub UploadFillsTheControlsFromEitherDrive()
         Using form As fclsFormMain = TestForm.Start()
             For Each port As String In {"COM1", "COM2"}
-                UsePort(form, port)
+                ChoosePort(form, port)
                 form.mnuDefault.PerformClick()
                 Click(form, form.btnRead, "Upload Data")
                 Assert.Equal({"04.000", "0.250", " Upload complete."}, {form.txtStroke.Text, form.txtLead.Text, form.lblMainStatus.Text})
@@ -45,7 +45,7 @@ Public Class DriveTests
             ' The S drive with auto-detect off, the R drive with it on.
             For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "0A"})}
                 If drive(0) = "COM1" Then Manual(form, "COM1")
-                If drive(0) = "COM2" Then UsePort(form, "COM2") : form.mnuAutoDetect.PerformClick()
+                If drive(0) = "COM2" Then ChoosePort(form, "COM2") : form.mnuAutoDetect.PerformClick()
                 Click(form, form.btnReadIDNum, "Read ID number")
                 Assert.Equal({drive(1), drive(2)}, {form.txtIDNumber.Text, form.lblVersion.Text})
                 form.txtIDNumber.Text = drive(3)
@@ -116,7 +116,7 @@ Public Class DriveTests
     <Fact>
     Public Sub RDriveReadBackFormsVerifyAtTheirByteEdges()
         Using form As fclsFormMain = TestForm.Start()
-            UsePort(form, "COM2")
+            ChoosePort(form, "COM2")
             Click(form, form.btnRead, "Upload Data")
             form.hsbGainIntg.Value = &HF
             form.hsbGainDerv.Value = &HF0
@@ -136,7 +136,7 @@ Public Class DriveTests
     <Fact>
     Public Sub SentIdThatDoesNotReadBackAsTypedIsAVerifyError()
         Using form As fclsFormMain = TestForm.Start()
-            UsePort(form, "COM2")
+            ChoosePort(form, "COM2")
             form.txtIDNumber.Text = "A"
             Click(form, form.btnSendIDNum, "Read ID number", "Download failure")
             Assert.Equal(" Download failure.", form.lblMainStatus.Text)
@@ -166,27 +166,10 @@ Public Class DriveTests
         End Using
     End Sub
 
-    ' Chooses a port from the Communication menu as a user's click does (the handler takes the
-    ' selected item; an item stays selected while the menu is not shown, so COM2 comes last).
-    Private Shared Sub UsePort(ByVal form As fclsFormMain, ByVal name As String)
-        Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
-        item.Select()
-        item.PerformClick()
-        Assert.Equal(name, form.srlPort.PortName)
-    End Sub
-
     ' Auto-detect off, with the port's line type and drive family chosen by hand.
     Private Shared Sub Manual(ByVal form As fclsFormMain, ByVal port As String)
-        UsePort(form, port)
         If form.mnuAutoDetect.Checked Then form.mnuAutoDetect.PerformClick()
-        form.TabControl1.SelectedTab = form.tpgUDLoad
-        If port = "COM1" Then
-            form.mnuRS232.PerformClick()
-            form.optVersionS.PerformClick()
-        Else
-            form.mnuRS485.PerformClick()
-            form.optVersionR.PerformClick()
-        End If
+        ChoosePort(form, port)
     End Sub
 
     ' Bytes as the program's frames carry them, one Windows-1252 character each.

@@ -218,7 +218,7 @@ Public Class MonitorTests
             form.mnuAutoDetect.PerformClick()
             form.TabControl1.SelectedTab = form.tpgHoming
             For Each reading As Integer In {4104, 4095}
-                lvdt.Position = reading : lvdt.Target = reading
+                lvdt.Position = reading - 60 : lvdt.Target = 9999    ' one step (60) before the capture
                 form.hsbPositionExt.Value = 1000
                 Using boxes As New Dialogs(DialogResult.OK)
                     form.btnReadLVDTExt.PerformClick()
@@ -311,20 +311,6 @@ Public Class MonitorTests
     Private Shared Sub Upload(ByVal form As fclsFormMain)
         form.TabControl1.SelectedTab = form.tpgUDLoad
         form.btnRead.PerformClick()
-    End Sub
-
-    ' The port menu as a user picks from it; with auto-detect off the user also picks COM2's line
-    ' (RS485) and family (R).
-    Private Shared Sub ChoosePort(ByVal form As fclsFormMain, ByVal name As String)
-        form.mnuComm.ShowDropDown()
-        form.mnuPortSet.ShowDropDown()
-        Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
-        item.Select()
-        item.PerformClick()
-        If name = "COM2" And Not form.mnuAutoDetect.Checked Then
-            form.mnuRS485.PerformClick()
-            form.optVersionR.PerformClick()
-        End If
     End Sub
 
     ' A Label or ListBox has no PerformClick: raise its DoubleClick as a user's double-click does.

@@ -12,6 +12,21 @@ Module TestForm
         Return form
     End Function
 
+    ' Picks a port from the Communication menu as a user does; with auto-detect off the user also
+    ' picks the line type and family of the drive on it (COM1: S on RS232, COM2: R on RS485).
+    Sub ChoosePort(ByVal form As fclsFormMain, ByVal name As String)
+        form.mnuComm.ShowDropDown()
+        form.mnuPortSet.ShowDropDown()
+        Dim item As ToolStripItem = form.mnuPortSet.DropDownItems("mnu" & name)
+        item.Select()
+        item.PerformClick()
+        If Not form.mnuAutoDetect.Checked Then
+            form.TabControl1.SelectedTab = form.tpgUDLoad
+            If name = "COM1" Then form.mnuRS232.PerformClick() : form.optVersionS.PerformClick()
+            If name = "COM2" Then form.mnuRS485.PerformClick() : form.optVersionR.PerformClick()
+        End If
+    End Sub
+
 End Module
 
 ' Answers the modal boxes that the form shows while it is alive, as a user would: each box's title
