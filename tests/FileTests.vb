@@ -38,20 +38,12 @@ Public Class FileTests
         Return values
     End Function
 
-    ' Starts the form as TestForm.Start does, on a settings folder of the test's choice.
-    Private Shared Function StartIn(ByVal folder As String) As fclsFormMain
-        Dim form As New fclsFormMain With {.g_AppFolder = folder}
-        form.Show()
-        Application.DoEvents()
-        Return form
-    End Function
-
     ' Opens a file of the given text from the form's settings folder.
     Private Shared Sub Open(ByVal form As fclsFormMain, ByVal name As String, ByVal text As String)
         Dim file As String = Path.Combine(form.g_AppFolder, name)
         IO.File.WriteAllText(file, text)
         form.dlgOpenFile.FileName = file
-        Using boxes As New FileDialogs(DialogResult.OK)
+        Using boxes As New Dialogs(DialogResult.OK)
             form.mnuOpen.PerformClick()
             Assert.Equal({"Load Setup"}, boxes.Titles)
         End Using
@@ -60,7 +52,7 @@ Public Class FileTests
     ' Saves to the form's settings folder; a new file brings the create prompt.
     Private Shared Sub Save(ByVal form As fclsFormMain, ByVal name As String)
         form.dlgSaveFile.FileName = Path.Combine(form.g_AppFolder, name)
-        Using boxes As New FileDialogs(DialogResult.OK)
+        Using boxes As New Dialogs(DialogResult.OK)
             form.mnuSave.PerformClick()
             Assert.Equal({"Save Setup", "Save"}, boxes.Titles)
         End Using
@@ -132,7 +124,7 @@ Public Class FileTests
         Try
             Dim preview As New Drawing.Printing.PreviewPrintController
             form.docPrinter.PrintController = preview
-            Using boxes As New FileDialogs(DialogResult.OK)
+            Using boxes As New Dialogs(DialogResult.OK)
                 form.mnuPrint.PerformClick()
                 Assert.Equal({"Print"}, boxes.Titles)
             End Using
@@ -158,7 +150,7 @@ Public Class FileTests
         Finally
             form.Dispose()
         End Try
-        form = StartIn(folder)
+        form = TestForm.Start(folder)
         Try
             Assert.True(CType(form.mnuPortSet.DropDownItems("mnuCOM2"), ToolStripMenuItem).Checked)
             Assert.True(form.mnuRS485.Checked AndAlso Not form.mnuRS232.Checked)
@@ -221,7 +213,7 @@ Public Class FileTests
         Try
             form.hsbGainProp.Value = 200
             form.dlgSaveFile.FileName = Path.Combine(form.g_AppFolder, "exit.dat")
-            Using boxes As New FileDialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK, DialogResult.No, DialogResult.Yes)
+            Using boxes As New Dialogs(DialogResult.Yes, DialogResult.OK, DialogResult.OK, DialogResult.No, DialogResult.Yes)
                 form.mnuExit.PerformClick()
                 Assert.True(File.Exists(form.dlgSaveFile.FileName))
                 form.Close()
@@ -272,7 +264,7 @@ Public Class FileTests
             Save(form, "changed.dat")
             form.mnuDefault.PerformClick()
             form.dlgOpenFile.FileName = form.dlgSaveFile.FileName
-            Using boxes As New FileDialogs(DialogResult.OK)
+            Using boxes As New Dialogs(DialogResult.OK)
                 form.mnuOpen.PerformClick()
             End Using
             Assert.Equal(changed, Screen(form))
@@ -313,7 +305,7 @@ Public Class FileTests
         Dim ini As String() = {"""Maker""", """www.maker.example""", """COMPORT=COM2""", """LINETYPE=1""", """OPTION=2XRD"""}
         Directory.CreateDirectory(folder)
         File.WriteAllLines(Path.Combine(folder, "CUSTOMER.INI"), ini)
-        Dim form As fclsFormMain = StartIn(folder)
+        Dim form As fclsFormMain = TestForm.Start(folder)
         Try
             Assert.True(form.mnuDuplex.Available AndAlso form.mnuRS485.Checked)
             Assert.Equal({"2", "COM2"}, {form.gstrTimes, form.srlPort.PortName})
@@ -364,7 +356,7 @@ Public Class FileTests
             For Each text As String In {"ab" & vbCrLf, OldFormat("13", "0000").Replace("par12     20", "par12     50")}
                 File.WriteAllText(Path.Combine(form.g_AppFolder, "bad.dat"), text)
                 form.dlgOpenFile.FileName = Path.Combine(form.g_AppFolder, "bad.dat")
-                Using boxes As New FileDialogs(DialogResult.OK)
+                Using boxes As New Dialogs(DialogResult.OK)
                     form.mnuOpen.PerformClick()
                     Assert.Equal({"Load Setup", "File Error"}, boxes.Titles)
                 End Using
@@ -381,7 +373,7 @@ Public Class FileTests
         Try
             form.hsbGainProp.Value = 200
             form.dlgSaveFile.FileName = Path.Combine(form.g_AppFolder, "cancelled.dat")
-            Using boxes As New FileDialogs(DialogResult.Cancel)
+            Using boxes As New Dialogs(DialogResult.Cancel)
                 form.mnuOpen.PerformClick()
                 form.mnuSave.PerformClick()
                 Assert.Equal({"Load Setup", "Save Setup"}, boxes.Titles)
@@ -422,43 +414,4 @@ Class SingleComparer
     Public Overloads Function GetHashCode(ByVal value As Double) As Integer Implements IEqualityComparer(Of Double).GetHashCode
         Return CSng(value).GetHashCode()
     End Function
-End Class
-
-' Answers the modal boxes as Dialogs does, except that an OK answer to a box with an accept button
-' presses that button as a user would: Mono's file dialogs give OK only through their Save/Open
-' button, which takes the FileName the test has set. The press is posted, so that a box it opens
-' (the create prompt) is answered by a later tick. A box counts as answered while it stays shown,
-' since a file dialog shown again keeps its last DialogResult.
-Class FileDialogs
-    Implements IDisposable
-
-    Public ReadOnly Titles As New List(Of String)
-    Private ReadOnly mAnswers As DialogResult()
-    Private ReadOnly mAnswered As New List(Of Form)
-    Private WithEvents mTimer As New Timer With {.Interval = 20}
-
-    Sub New(ByVal ParamArray answers As DialogResult())
-        mAnswers = answers
-        mTimer.Start()
-    End Sub
-
-    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        mAnswered.RemoveAll(Function(box) Not box.Visible)
-        For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If box.Modal AndAlso box.Visible AndAlso Not mAnswered.Contains(box) Then
-                mAnswered.Add(box)
-                Titles.Add(box.Text)
-                Dim answer As DialogResult = mAnswers(Math.Min(Titles.Count, mAnswers.Length) - 1)
-                If answer = DialogResult.OK AndAlso box.AcceptButton IsNot Nothing Then
-                    box.BeginInvoke(New Action(AddressOf box.AcceptButton.PerformClick))
-                Else
-                    box.DialogResult = answer
-                End If
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mTimer.Dispose()
-    End Sub
 End Class

@@ -1,12 +1,12 @@
 Imports System.IO
 
-' Creates the main form as the program does, with its settings folder in a fresh temporary folder
-' instead of the real home.
+' Creates the main form as the program does, with its settings folder in the given folder or a
+' fresh temporary one instead of the real home.
 Module TestForm
 
-    Function Start() As fclsFormMain
+    Function Start(Optional ByVal folder As String = Nothing) As fclsFormMain
         Dim form As New fclsFormMain
-        form.g_AppFolder = Path.Combine(Path.GetTempPath(), "TordaTec.Tests", Guid.NewGuid().ToString("N"))
+        form.g_AppFolder = If(folder, Path.Combine(Path.GetTempPath(), "TordaTec.Tests", Guid.NewGuid().ToString("N")))
         form.Show()
         Application.DoEvents()
         Return form
@@ -30,12 +30,17 @@ Module TestForm
 End Module
 
 ' Answers the modal boxes that the form shows while it is alive, as a user would: each box's title
-' is recorded and the box closed with the next answer (the last answer serves every later box).
+' is recorded and the box answered with the next answer (the last answer serves every later box).
+' An OK answer to a box with an accept button presses that button: Mono's file dialogs give OK
+' only through their Save/Open button, which takes the FileName the test has set. The press is
+' posted, so that a box it opens (the create prompt) is answered by a later tick. A box counts as
+' answered while it stays shown, since a file dialog shown again keeps its last DialogResult.
 Class Dialogs
     Implements IDisposable
 
     Public ReadOnly Titles As New List(Of String)
     Private ReadOnly mAnswers As DialogResult()
+    Private ReadOnly mAnswered As New List(Of Form)
     Private WithEvents mTimer As New Timer With {.Interval = 20}
 
     Sub New(ByVal ParamArray answers As DialogResult())
@@ -44,10 +49,17 @@ Class Dialogs
     End Sub
 
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        mAnswered.RemoveAll(Function(box) Not box.Visible)
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            If box.Modal AndAlso box.DialogResult = DialogResult.None Then
+            If box.Modal AndAlso box.Visible AndAlso Not mAnswered.Contains(box) Then
+                mAnswered.Add(box)
                 Titles.Add(box.Text)
-                box.DialogResult = mAnswers(Math.Min(Titles.Count, mAnswers.Length) - 1)
+                Dim answer As DialogResult = mAnswers(Math.Min(Titles.Count, mAnswers.Length) - 1)
+                If answer = DialogResult.OK AndAlso box.AcceptButton IsNot Nothing Then
+                    box.BeginInvoke(New Action(AddressOf box.AcceptButton.PerformClick))
+                Else
+                    box.DialogResult = answer
+                End If
             End If
         Next
     End Sub
