@@ -581,6 +581,7 @@ Partial Public Class fclsFormMain
                     'analyze data that has arrived
                     OldDataUL()
 
+                    Me.InvokeLostFocus(txtLead, e)
                     'scale and display all data
                     ScaleAll()
 

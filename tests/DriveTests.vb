@@ -17,6 +17,13 @@ Public Class DriveTests
                 Assert.Equal({"04.000", "0.250", " Upload complete."}, {form.txtStroke.Text, form.txtLead.Text, form.lblMainStatus.Text})
                 Assert.Equal({-5, 8}, {form.hsbOffset.Value, CInt(form.nudMPoles.Value)})
                 Assert.True(form.optFailRet.Checked And form.optHomeExt.Checked)
+                ' A retract speed shown for another lead reads at the uploaded lead after the upload.
+                form.TabControl1.SelectedTab = form.tpgTuning
+                form.txtLead.Focus()
+                form.txtLead.Text = "0.500"
+                form.txtStroke.Focus()
+                Click(form, form.btnRead, "Upload Data")
+                Assert.Equal(If(port = "COM1", "09.38", "05.68"), form.lblSpdRet.Text)
             Next
         End Using
     End Sub
