@@ -501,8 +501,8 @@ Partial Public Class fclsFormMain
                 Case Is = "R"
 
                     ' Val with the "&H" prefix reads the ID box as hexadecimal, so "05" gives 5 +
-                    ' &H90 = &H95. IDs above &H6F push the sum past 255, and CByte then throws
-                    ' OverflowException when the frame is built.
+                    ' &H90 = &H95. IDs above &H6F push the sum past 255; the frame takes its low
+                    ' byte, so ID 70 gives &H00.
                     intUnitID = Val("&H" & txtIDNumber.Text) + &H90
 
                     'fill the array of command strings
@@ -537,7 +537,7 @@ Partial Public Class fclsFormMain
                         'string into byte array for base unit
                         ReDim bytID(gstrPar(intPar).Length - 1)
                         bytID = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(intPar))
-                        bytTxd(0) = CByte(intUnitID)
+                        bytTxd(0) = CByte(intUnitID And 255)
                         ' After this loop intCount equals bytID.Length, so the carriage return
                         ' lands right after the last command byte and intCount + 2 is the whole
                         ' frame length. A two-byte command gives the ID at 0, the command at 1 and

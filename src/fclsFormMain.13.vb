@@ -314,7 +314,7 @@ Partial Public Class fclsFormMain
                     ' Timer counts seconds since midnight. This loop spins for 0.2 s on the UI
                     ' thread.
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause
+                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
                     Loop
                     bytFunc = 36
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -344,7 +344,7 @@ Partial Public Class fclsFormMain
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause
+                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
                     Loop
 
                     With srlPort
@@ -372,8 +372,8 @@ Partial Public Class fclsFormMain
             End If
 
             ' A high byte of 0 to 15 limits the value to 0 to 4095 (15 * 256 + 255). Any higher
-            ' byte is reported as a blank register.
-            If bytValueH(0) <= 15 Then
+            ' byte, or an empty reply, is reported as a blank register.
+            If strRcvd.Length > 0 And bytValueH(0) <= 15 Then
                 hsbPositionExt.Value = bytValueH(0) * 256 + bytValueL(0)
             Else
                 MessageBox.Show("Position data register is blank.", "Extend/retract position", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -461,7 +461,7 @@ Partial Public Class fclsFormMain
                     If gblnOkCRC = False Then Exit Sub
                     strRcvd = ""
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause
+                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
                     Loop
                     bytFunc = 35
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -488,7 +488,7 @@ Partial Public Class fclsFormMain
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause
+                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
                     Loop
 
                     With srlPort
@@ -515,7 +515,7 @@ Partial Public Class fclsFormMain
                 bytValueL = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strRcvd.Substring(bytOffsetA + 1, 1))
             End If
 
-            If bytValueH(0) <= 15 Then
+            If strRcvd.Length > 0 And bytValueH(0) <= 15 Then
                 hsbPositionRet.Value = bytValueH(0) * 256 + bytValueL(0)
             Else
                 MessageBox.Show("Position data register is blank.", "Extend/retract position", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -749,7 +749,7 @@ Partial Public Class fclsFormMain
                         ' raises an IndexOutOfRangeException.
                         ReDim bytParArray(gstrPar(bytI).Length - 1)
                         bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(bytI))
-                        bytTxArray(0) = CByte(intPDResID)
+                        bytTxArray(0) = CByte(intPDResID And 255)
                         For intX = 0 To bytParArray.Length - 1
                             bytTxArray(intX + 1) = bytParArray(intX)
                         Next
@@ -765,7 +765,7 @@ Partial Public Class fclsFormMain
                         ' Parameters are written without waiting for any answer. This 0.05 s pause
                         ' is the only spacing between frames.
                         dblPause = DateAndTime.Timer + 0.05
-                        Do While DateAndTime.Timer <= dblPause
+                        Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
                         Loop
                         pgbCommStatus.Value += 1
                     Next
@@ -818,7 +818,7 @@ Partial Public Class fclsFormMain
                         End With
                         strParNumber = gstrPar(bytI).Substring(0, 2)
                         bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strParNumber)
-                        bytTxArray(0) = CByte(intPDResID)
+                        bytTxArray(0) = CByte(intPDResID And 255)
                         bytTxArray(1) = bytParArray(0)
                         bytTxArray(2) = bytParArray(1)
                         bytTxArray(3) = 13

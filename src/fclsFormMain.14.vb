@@ -127,7 +127,7 @@ Partial Public Class fclsFormMain
                     ' buffers are cleared and the ID is read back.
                     sngWaitTime = DateAndTime.Timer + 0.2 'determine pause length
                     Do
-                        If DateAndTime.Timer > sngWaitTime Then Exit Do 'pause
+                        If DateAndTime.Timer > sngWaitTime Or DateAndTime.Timer < sngWaitTime - 1 Then Exit Do 'pause
                     Loop
 
                     ' Clear anything that arrived for the write command so the read below only
@@ -159,10 +159,9 @@ Partial Public Class fclsFormMain
                     ' into hex text so it can be compared with the entry.
                     strReceive = Hex(Asc(strReceive.Substring(2, 1))) 'return received value if no error
                     strReceive = strReceive.PadLeft(2, "0"c)
-                    ' The comparison is case-insensitive under Option Compare Text, but the echo
-                    ' is always two digits. So "0a" verifies against "0A", while a one-digit entry
-                    ' such as "A" fails against "0A".
-                    If strReceive <> strNumSend Then
+                    ' The comparison is case-insensitive under Option Compare Text, and the entry
+                    ' is padded to the echo's two digits. So "0a" and "A" both verify against "0A".
+                    If strReceive <> strNumSend.PadLeft(2, "0"c) Then
                         MessageBox.Show("Verify error.", "Download failure", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         If srlPort.IsOpen Then srlPort.Close()
 
@@ -532,7 +531,7 @@ Partial Public Class fclsFormMain
                     If mnuCOMItem.Name = mnuPortSet.DropDownItems(i).Name Then blnDuplicate = False
                 Next
                 If blnDuplicate = True Then
-                    mnuPortSet.DropDownItems.Insert(j, mnuCOMItem)
+                    mnuPortSet.DropDownItems.Add(mnuCOMItem)
                     If strExisting <> "" AndAlso mnuCOMItem.Name = strExisting Then mnuCOMItem.Checked = True
                 End If
             Next

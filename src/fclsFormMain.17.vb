@@ -135,7 +135,7 @@ Partial Public Class fclsFormMain
 
                 ' Busy-waits for up to 0.1 s until exactly bytReadTo bytes are buffered. A reply
                 ' of any other length waits out the full timeout.
-                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or (VB.Timer > dblTime)
+                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or (VB.Timer > dblTime) Or (VB.Timer < dblTime - 1)
 
                 strInString = srlPort.ReadExisting
 
@@ -363,7 +363,7 @@ Partial Public Class fclsFormMain
 
                         strData = dblNum
                         strData = strData.PadLeft(4, "0")
-                        strData = strData.Substring(0, 2) & "." & strData.Substring(2, 2)
+                        strData = strData.Substring(0, strData.Length - 2) & "." & strData.Substring(strData.Length - 2, 2)
 
                         If blnTOpos Then strData = "-" & strData
 

@@ -290,6 +290,7 @@ Partial Public Class fclsFormMain
                 s_lPage = 1
 
         End Select
+        fntPrintFont.Dispose()
     End Sub
 
     ''' <summary>
@@ -361,9 +362,9 @@ Partial Public Class fclsFormMain
             Exit Sub
         End If
         'If All characters are not available, wait for the next DataReceived event
-        If (Me.srlPort.BytesToRead <> Me.srlPort.ReceivedBytesThreshold) Then
-            ' A reply counts as complete only when the buffered count equals
-            ' ReceivedBytesThreshold exactly. Fewer or more bytes both wait for a later event.
+        If (Me.srlPort.BytesToRead < Me.srlPort.ReceivedBytesThreshold) Then
+            ' A reply counts as complete once the buffered count reaches ReceivedBytesThreshold.
+            ' Fewer bytes wait for a later event.
             Exit Sub
         End If
 

@@ -17,8 +17,8 @@ Partial Public Class fclsFormMain
         Dim bytParByte(1) As Byte
         Dim intX As Integer = 0
         ' The first byte of every frame is the hex ID plus &H90, so ID "09" gives &H99, the same
-        ' first byte the auto-detect probe uses. IDs above "6F" exceed &HFF and make CByte throw
-        ' inside the Try.
+        ' first byte the auto-detect probe uses. IDs above "6F" exceed &HFF, and the frame takes
+        ' the low byte.
         bytHexIDCode = Val("&H" + Me.txtIDNumber.Text) + &H90
         Try
             Call PCodeLoad()
@@ -45,7 +45,7 @@ Partial Public Class fclsFormMain
             ReDim bytPtcolTXBuff(gstrPar(intIndex).Length + 1)
             ReDim bytParByte(gstrPar(intIndex).Length - 1)
             bytParByte = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(intIndex))
-            bytPtcolTXBuff(0) = CByte(bytHexIDCode)
+            bytPtcolTXBuff(0) = CByte(bytHexIDCode And 255)
             For intX = 0 To gstrPar(intIndex).Length - 1
                 bytPtcolTXBuff(intX + 1) = bytParByte(intX)
             Next
@@ -59,7 +59,7 @@ Partial Public Class fclsFormMain
             Do
             Loop While srlPort.BytesToWrite <> 0
             sngStopTimer = DateAndTime.Timer + 0.05
-            Do Until DateAndTime.Timer > sngStopTimer
+            Do Until DateAndTime.Timer > sngStopTimer Or DateAndTime.Timer < sngStopTimer - 1
             Loop
             ' Parameters 21 to 31 carry a third character with bit 8 set. Nothing is sent in this
             ' block. It rewrites gstrPar(intIndex) into the form the verify check further down
@@ -94,7 +94,7 @@ Partial Public Class fclsFormMain
                     End Select
             End Select
             sngStopTimer = DateAndTime.Timer + 0.05
-            Do Until DateAndTime.Timer > sngStopTimer
+            Do Until DateAndTime.Timer > sngStopTimer Or DateAndTime.Timer < sngStopTimer - 1
             Loop
             With srlPort
                 .DiscardInBuffer()
@@ -107,7 +107,7 @@ Partial Public Class fclsFormMain
             ' in all. Its reply is checked against the value just written.
             strStart = gstrPar(intIndex).Substring(0, 2)
             bytParByte = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strStart)
-            bytPtcolTXBuff(0) = CByte(bytHexIDCode)
+            bytPtcolTXBuff(0) = CByte(bytHexIDCode And 255)
             bytPtcolTXBuff(1) = bytParByte(0)
             bytPtcolTXBuff(2) = bytParByte(1)
             bytPtcolTXBuff(3) = &HD
@@ -231,7 +231,7 @@ Partial Public Class fclsFormMain
             Do
             Loop While .BytesToWrite <> 0
             sngwait = DateAndTime.Timer + 1
-            Do Until DateAndTime.Timer > sngwait Or gblnReceived
+            Do Until DateAndTime.Timer > sngwait Or DateAndTime.Timer < sngwait - 1 Or gblnReceived
             Loop
         End With
         If gblnReceived = False And gblnFromScan = False Then
@@ -301,7 +301,7 @@ Partial Public Class fclsFormMain
                     Do
                     Loop While srlPort.BytesToWrite <> 0
                     sngStopTimer = DateAndTime.Timer + 0.2 ' allow 200ms for response
-                    Do Until sngStopTimer <= DateAndTime.Timer
+                    Do Until sngStopTimer <= DateAndTime.Timer Or DateAndTime.Timer < sngStopTimer - 1
                     Loop
                     gstrRxd = srlPort.ReadExisting
                     If gstrRxd.Length > 4 Then
@@ -398,6 +398,7 @@ Partial Public Class fclsFormMain
                 Exit Sub
             End If
         Catch ex As Exception
+            blnSetup = False
             MainErrTrap()
         End Try
     End Sub

@@ -130,7 +130,7 @@ Friend Class SDrive
     Private Function Inputs() As Integer()
         Dim a As SimulatedActuator = Actuator
         Dim atStop As Boolean = a.Position = a.Target
-        Dim current As Integer = 2048 + 8 * a.Speed + If(a.Speed = 0, 40, 0)
+        Dim current As Integer = 2048 + 30 * a.Speed + If(a.Speed = 0, 40, 0)
         Return {a.Position, 2048 + (a.Target - a.Position) \ 8, a.Target \ 2, CInt(a.Temperature), current,
             1200 + Math.Abs(a.Speed) * 10, a.Position, If(a.Temperature > 500, &H20, 0),
             If(a.Extending, 1, 2), If(atStop, If(a.Extending, 1, 2), 4),
@@ -180,7 +180,7 @@ Friend Class RDrive
     End Sub
 
     Protected Overrides Function Reply(ByVal f As Byte()) As Byte()
-        If f.Length < 4 OrElse f(f.Length - 1) <> 13 OrElse (f(0) <> mID + &H90 And f(0) <> &H99) Then Return Nothing
+        If f.Length < 4 OrElse f(f.Length - 1) <> 13 OrElse (f(0) <> ((mID + &H90) And &HFF) And f(0) <> &H99) Then Return Nothing
         Dim code As String = ChrW(f(1)) & ChrW(f(2))
         Dim payload As Byte() = f.Skip(3).Take(f.Length - 4).ToArray()
         Actuator.Step()

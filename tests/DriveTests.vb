@@ -50,7 +50,8 @@ Public Class DriveTests
     Public Sub DriveIdReadsAndSendsOnEitherDrive()
         Using form As fclsFormMain = TestForm.Start()
             ' The S drive with auto-detect off, the R drive with it on.
-            For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "0A"})}
+            ' R ID 70 puts the address byte past &HFF; the frames take its low byte, &H00.
+            For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "70"})}
                 If drive(0) = "COM1" Then Manual(form, "COM1")
                 If drive(0) = "COM2" Then ChoosePort(form, "COM2") : form.mnuAutoDetect.PerformClick()
                 Click(form, form.btnReadIDNum, "Read ID number")
@@ -62,6 +63,8 @@ Public Class DriveTests
                 Assert.Equal(drive(3), form.txtIDNumber.Text)
                 Click(form, form.btnRead, "Upload Data")
                 Assert.Equal(" Upload complete.", form.lblMainStatus.Text)
+                Click(form, form.btnSend, "Download Data")
+                Assert.Equal(" Download complete.", form.lblMainStatus.Text)
                 form.txtIDNumber.Text = drive(1)
                 Click(form, form.btnSendIDNum, "Read ID number")
             Next
@@ -107,12 +110,14 @@ Public Class DriveTests
     End Sub
 
     <Fact>
-    Public Sub EchoAheadOfAnUnexpectedReplyLeavesItUnheard()
+    Public Sub EchoAheadOfAnUnexpectedReplyFailsItsCrc()
         Using form As fclsFormMain = TestForm.Start()
             Manual(form, "COM1")
             form.mnuRS485.PerformClick()
             Click(form, form.btnRead, "Upload Data", "Communication Status")
             Assert.Equal({"06.000", "<<Communication failure."}, {form.txtStroke.Text, form.lblMainStatus.Text})
+            ' Echo and reply together are more bytes than the reply's threshold: they are read.
+            Assert.NotEmpty(form.gstrRxd)
 
             form.mnuRS232.PerformClick()
             Click(form, form.btnRead, "Upload Data")
@@ -141,12 +146,12 @@ Public Class DriveTests
     End Sub
 
     <Fact>
-    Public Sub SentIdThatDoesNotReadBackAsTypedIsAVerifyError()
+    Public Sub OneDigitIdVerifiesAgainstItsTwoDigitReadBack()
         Using form As fclsFormMain = TestForm.Start()
             ChoosePort(form, "COM2")
             form.txtIDNumber.Text = "A"
-            Click(form, form.btnSendIDNum, "Read ID number", "Download failure")
-            Assert.Equal(" Download failure.", form.lblMainStatus.Text)
+            Click(form, form.btnSendIDNum, "Read ID number")
+            Assert.Equal(" Download complete.", form.lblMainStatus.Text)
             form.txtIDNumber.Text = "03"
             Click(form, form.btnSendIDNum, "Read ID number")
             Assert.Equal(" Download complete.", form.lblMainStatus.Text)
@@ -160,6 +165,18 @@ Public Class DriveTests
             form.txtIDNumber.Text = "0E"
             Click(form, form.btnRead, "Upload Data", "Communication Error")
             Assert.Equal({"06.000", " Communication error."}, {form.txtStroke.Text, form.lblMainStatus.Text})
+        End Using
+    End Sub
+
+    ' Auto-detect on a port that is gone (named in CUSTOMER.INI) reports the error once and sends
+    ' nothing.
+    <Fact>
+    Public Sub AutoDetectOnAPortThatIsGoneStopsTheJob()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "TordaTec.Tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllLines(Path.Combine(folder, "CUSTOMER.INI"), {"""Maker""", """www.maker.example""", """COMPORT=COM3""", """LINETYPE=0""", """OPTION=1XRS"""})
+        Using form As fclsFormMain = TestForm.Start(folder)
+            Click(form, form.btnReadIDNum, "Read ID number", "General Error")
         End Using
     End Sub
 

@@ -145,6 +145,19 @@ Public Class MonitorTests
                 Assert.InRange(ticker.Count, 5, 20)
             End Using
             Assert.False(form.srlPort.IsOpen)
+
+            ' Model 75 shows a full-speed current past 100 mA with its three whole digits.
+            form.TabControl1.SelectedTab = form.tpgModel
+            form.optSL4075.PerformClick()
+            form.TabControl1.SelectedTab = form.tpgMonDrive
+            Dim currents As New HashSet(Of String)
+            Using ticker As New Ticker(Sub(n)
+                                           currents.Add(form.lblCurrentMon.Text)
+                                           If n = 30 Then form.btnMonStop.PerformClick()
+                                       End Sub)
+                form.btnMonStart.PerformClick()
+            End Using
+            Assert.Contains(currents, Function(c) c Like "*1##.##")
         Finally
             form.Dispose()
         End Try
