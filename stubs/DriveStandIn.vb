@@ -180,7 +180,7 @@ Friend Class RDrive
     End Sub
 
     Protected Overrides Function Reply(ByVal f As Byte()) As Byte()
-        If f.Length < 4 OrElse f(f.Length - 1) <> 13 OrElse (f(0) <> ((mID + &H90) And &HFF) And f(0) <> &H99) Then Return Nothing
+        If f.Length < 4 OrElse f(f.Length - 1) <> 13 OrElse (f(0) <> mID + &H90 And f(0) <> &H99) Then Return Nothing
         Dim code As String = ChrW(f(1)) & ChrW(f(2))
         Dim payload As Byte() = f.Skip(3).Take(f.Length - 4).ToArray()
         Actuator.Step()

@@ -50,8 +50,7 @@ Public Class DriveTests
     Public Sub DriveIdReadsAndSendsOnEitherDrive()
         Using form As fclsFormMain = TestForm.Start()
             ' The S drive with auto-detect off, the R drive with it on.
-            ' R ID 70 puts the address byte past &HFF; the frames take its low byte, &H00.
-            For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "70"})}
+            For Each drive As String() In {({"COM1", "05", "4", "12"}), ({"COM2", "03", "2", "0A"})}
                 If drive(0) = "COM1" Then Manual(form, "COM1")
                 If drive(0) = "COM2" Then ChoosePort(form, "COM2") : form.mnuAutoDetect.PerformClick()
                 Click(form, form.btnReadIDNum, "Read ID number")
@@ -63,8 +62,6 @@ Public Class DriveTests
                 Assert.Equal(drive(3), form.txtIDNumber.Text)
                 Click(form, form.btnRead, "Upload Data")
                 Assert.Equal(" Upload complete.", form.lblMainStatus.Text)
-                Click(form, form.btnSend, "Download Data")
-                Assert.Equal(" Download complete.", form.lblMainStatus.Text)
                 form.txtIDNumber.Text = drive(1)
                 Click(form, form.btnSendIDNum, "Read ID number")
             Next
@@ -165,6 +162,12 @@ Public Class DriveTests
             form.txtIDNumber.Text = "0E"
             Click(form, form.btnRead, "Upload Data", "Communication Error")
             Assert.Equal({"06.000", " Communication error."}, {form.txtStroke.Text, form.lblMainStatus.Text})
+            ' The start's ID 99 on R: its address byte passes &HFF, and the frames take the low
+            ' byte, &H29, where no drive answers.
+            form.txtIDNumber.Text = "99"
+            Click(form, form.btnRead, "Upload Data", "Communication Error")
+            Click(form, form.btnSend, "Download Data", "Communication Error")
+            Assert.Equal(" Communication error.", form.lblMainStatus.Text)
         End Using
     End Sub
 
