@@ -162,8 +162,8 @@ Public Class DriveTests
             form.txtIDNumber.Text = "0E"
             Click(form, form.btnRead, "Upload Data", "Communication Error")
             Assert.Equal({"06.000", " Communication error."}, {form.txtStroke.Text, form.lblMainStatus.Text})
-            ' The start's ID 99 on R: its address byte passes &HFF, and the frames take the low
-            ' byte, &H29, where no drive answers.
+            ' ID 99 on R, as an opened settings file can set it: its address byte passes &HFF,
+            ' and the frames take the low byte, &H29, where no drive answers.
             form.txtIDNumber.Text = "99"
             Click(form, form.btnRead, "Upload Data", "Communication Error")
             Click(form, form.btnSend, "Download Data", "Communication Error")
