@@ -231,7 +231,7 @@ Partial Public Class fclsFormMain
             Do
             Loop While .BytesToWrite <> 0
             sngwait = DateAndTime.Timer + 1
-            Do Until DateAndTime.Timer > sngwait Or DateAndTime.Timer < sngwait - 1 Or gblnReceived
+            Do Until DateAndTime.Timer > sngwait Or DateAndTime.Timer < sngwait - 2 Or gblnReceived
             Loop
         End With
         If gblnReceived = False And gblnFromScan = False Then

@@ -89,6 +89,14 @@ Public Class MonitorTests
                     form.hsbGainProp.Value = 1
                     Upload(form)
                     Assert.Equal(If(port = "COM1", 77, 66), form.hsbGainProp.Value)
+                    If port = "COM2" Then Continue For
+                    ' The S drive's registers 5 and 6 take the acceleration as 51.2 / (40 / 6) =
+                    ' 7.68: whole part 7 and a positive fraction word.
+                    form.hsbAccel.Value = 40
+                    DoubleClick(form.lblAccel)
+                    Dim registers As Integer() = CType(GetType(SDrive).GetField("mRegs", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(DriveStandIn.OnPort("COM1")), Integer())
+                    Assert.Equal(7, registers(5))
+                    Assert.InRange(registers(6), 679 * 65, 680 * 65)
                 Next
                 Assert.Equal({"Upload Data", "Upload Data", "Upload Data"}, boxes.Titles)
             End Using
