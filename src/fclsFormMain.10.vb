@@ -472,7 +472,7 @@ Partial Public Class fclsFormMain
                 Loop
                 ' A fixed 0.2 s busy wait without DoEvents; the form does not repaint during it.
                 lngTimeStart = DateAndTime.Timer + 0.2
-                Do Until DateAndTime.Timer > lngTimeStart Or DateAndTime.Timer < lngTimeStart - 1
+                Do Until TimeUp(lngTimeStart)
                 Loop
                 lngTimeStart = DateAndTime.Timer + 0.5
                 ' DoEvents keeps the UI responsive while up to 0.5 s passes. This loop only polls
@@ -482,7 +482,7 @@ Partial Public Class fclsFormMain
                     If gblnWaiting = False Then
                         Exit Do
                     End If
-                Loop Until DateAndTime.Timer > lngTimeStart Or DateAndTime.Timer < lngTimeStart - 1
+                Loop Until TimeUp(lngTimeStart)
                 WaitOKCRC()
 
                 If srlPort.IsOpen = False Then
@@ -570,7 +570,7 @@ Partial Public Class fclsFormMain
                         Exit Do
                     End If
 
-                Loop Until DateAndTime.Timer >= lngTimeStart Or DateAndTime.Timer < lngTimeStart - 1
+                Loop Until TimeUp(lngTimeStart)
 
                 ' Scans skip WaitOKCRC and stop after one attempt, even with a bad CRC.
                 If gblnFromScan = False Then

@@ -314,7 +314,7 @@ Partial Public Class fclsFormMain
                     ' Timer counts seconds since midnight. This loop spins for 0.2 s on the UI
                     ' thread.
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
+                    Do Until TimeUp(dblPause)
                     Loop
                     bytFunc = 36
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -344,7 +344,7 @@ Partial Public Class fclsFormMain
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
+                    Do Until TimeUp(dblPause)
                     Loop
 
                     With srlPort
@@ -461,7 +461,7 @@ Partial Public Class fclsFormMain
                     If gblnOkCRC = False Then Exit Sub
                     strRcvd = ""
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
+                    Do Until TimeUp(dblPause)
                     Loop
                     bytFunc = 35
                     OmniRead(bytFunc, bytD, strRcvd)
@@ -488,7 +488,7 @@ Partial Public Class fclsFormMain
                     Do Until srlPort.BytesToWrite = 0
                     Loop
                     dblPause = DateAndTime.Timer + 0.2
-                    Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
+                    Do Until TimeUp(dblPause)
                     Loop
 
                     With srlPort
@@ -765,7 +765,7 @@ Partial Public Class fclsFormMain
                         ' Parameters are written without waiting for any answer. This 0.05 s pause
                         ' is the only spacing between frames.
                         dblPause = DateAndTime.Timer + 0.05
-                        Do While DateAndTime.Timer <= dblPause And DateAndTime.Timer >= dblPause - 1
+                        Do Until TimeUp(dblPause)
                         Loop
                         pgbCommStatus.Value += 1
                     Next

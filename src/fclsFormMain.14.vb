@@ -127,7 +127,7 @@ Partial Public Class fclsFormMain
                     ' buffers are cleared and the ID is read back.
                     sngWaitTime = DateAndTime.Timer + 0.2 'determine pause length
                     Do
-                        If DateAndTime.Timer > sngWaitTime Or DateAndTime.Timer < sngWaitTime - 1 Then Exit Do 'pause
+                        If TimeUp(sngWaitTime) Then Exit Do 'pause
                     Loop
 
                     ' Clear anything that arrived for the write command so the read below only

@@ -135,7 +135,7 @@ Partial Public Class fclsFormMain
 
                 ' Busy-waits for up to 0.1 s until exactly bytReadTo bytes are buffered. A reply
                 ' of any other length waits out the full timeout.
-                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or (VB.Timer > dblTime) Or (VB.Timer < dblTime - 1)
+                Do : Loop Until (srlPort.BytesToRead = bytReadTo) Or TimeUp(dblTime)
 
                 strInString = srlPort.ReadExisting
 

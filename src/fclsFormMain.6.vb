@@ -59,7 +59,7 @@ Partial Public Class fclsFormMain
             Do
             Loop While srlPort.BytesToWrite <> 0
             sngStopTimer = DateAndTime.Timer + 0.05
-            Do Until DateAndTime.Timer > sngStopTimer Or DateAndTime.Timer < sngStopTimer - 1
+            Do Until TimeUp(sngStopTimer)
             Loop
             ' Parameters 21 to 31 carry a third character with bit 8 set. Nothing is sent in this
             ' block. It rewrites gstrPar(intIndex) into the form the verify check further down
@@ -94,7 +94,7 @@ Partial Public Class fclsFormMain
                     End Select
             End Select
             sngStopTimer = DateAndTime.Timer + 0.05
-            Do Until DateAndTime.Timer > sngStopTimer Or DateAndTime.Timer < sngStopTimer - 1
+            Do Until TimeUp(sngStopTimer)
             Loop
             With srlPort
                 .DiscardInBuffer()
@@ -231,7 +231,7 @@ Partial Public Class fclsFormMain
             Do
             Loop While .BytesToWrite <> 0
             sngwait = DateAndTime.Timer + 1
-            Do Until DateAndTime.Timer > sngwait Or DateAndTime.Timer < sngwait - 2 Or gblnReceived
+            Do Until TimeUp(sngwait) Or gblnReceived
             Loop
         End With
         If gblnReceived = False And gblnFromScan = False Then
@@ -301,7 +301,7 @@ Partial Public Class fclsFormMain
                     Do
                     Loop While srlPort.BytesToWrite <> 0
                     sngStopTimer = DateAndTime.Timer + 0.2 ' allow 200ms for response
-                    Do Until sngStopTimer <= DateAndTime.Timer Or DateAndTime.Timer < sngStopTimer - 1
+                    Do Until TimeUp(sngStopTimer)
                     Loop
                     gstrRxd = srlPort.ReadExisting
                     If gstrRxd.Length > 4 Then
@@ -544,6 +544,14 @@ Partial Public Class fclsFormMain
             blnCarry = False
         End If
         ShiftRight = bytbyte
+    End Function
+    ''' <summary>
+    ''' True once Timer has passed dblDeadline. Timer counts seconds since midnight and wraps to
+    ''' zero there, so a Timer more than 2 s below the deadline (the waits are 1 s at most) also
+    ''' counts as passed.
+    ''' </summary>
+    Public Function TimeUp(ByVal dblDeadline As Double) As Boolean
+        Return DateAndTime.Timer > dblDeadline Or DateAndTime.Timer < dblDeadline - 2
     End Function
     Public Sub MainErrTrap()
         If srlPort.IsOpen Then
