@@ -1,4 +1,6 @@
 Option Compare Text
+Imports System
+Imports Microsoft.VisualBasic
 Imports System.Drawing.Printing
 Imports System.IO.IsolatedStorage
 Imports System.IO.Ports
