@@ -17,7 +17,7 @@ Partial Public Class fclsFormMain
     ''' </summary>
     Private Sub btnMonStart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMonStart.Click
 
-        Dim blnTOpos As Boolean
+        Dim blnMinus As Boolean
         Dim bytX, bytY As Integer
         Dim bytCount As Byte
         Dim strOut As String
@@ -31,11 +31,11 @@ Partial Public Class fclsFormMain
         Dim bytNum As Integer
         Dim bytReadTo As Integer
         Dim intCount As Integer
-        Dim singTemp, singSum As Single
+        Dim singTemp, sngPosScale As Single
         Dim strRaw As String
         Dim strSign As String
         Dim strPrevious As String
-        Dim strIntensity As String
+        Dim strPayload As String
         Dim strMinus As String
         Dim strPlus As String
         Dim strLast(12) As String
@@ -65,7 +65,7 @@ Partial Public Class fclsFormMain
         ReDim bytTemp(6)
 
         FormatNumber(txtStroke.Text, strRaw)
-        singSum = Val(strRaw)
+        sngPosScale = Val(strRaw)
 
         Try
 
@@ -89,7 +89,7 @@ Partial Public Class fclsFormMain
             ' position in thousandths. Stroke 50 gives 4095 / 50 * 0.001 = 0.0819, and count 4095
             ' then reads "50.000". A stroke that Val reads as zero makes this infinite, and every
             ' actual position then shows zero.
-            singSum = 4095 / singSum * 0.001
+            sngPosScale = 4095 / sngPosScale * 0.001
 
             btnMonStart.Enabled = False
             btnMonStop.Enabled = True
@@ -211,10 +211,10 @@ Partial Public Class fclsFormMain
                     ' Skips the ID, function code and byte count. The 24 data bytes hold 12
                     ' two-byte fields, high byte first, read at offsets 0, 2, ..., 22 and tracked
                     ' in strLast(1) to strLast(12).
-                    strIntensity = strInString.Substring(3, 24)
+                    strPayload = strInString.Substring(3, 24)
 
                     'LVDT Position
-                    strbyte = strIntensity.Substring(0, 2)
+                    strbyte = strPayload.Substring(0, 2)
                     ' Each field is decoded and redrawn only when its two raw characters differ
                     ' from the last frame. strLast starts as Nothing, so the first frame draws
                     ' every field.
@@ -239,7 +239,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'OpAmp Feedback (Zero OpAmp)
-                    strbyte = strIntensity.Substring(2, 2)
+                    strbyte = strPayload.Substring(2, 2)
                     If strbyte <> strLast(2) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -257,7 +257,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Command Position
-                    strbyte = strIntensity.Substring(4, 2)
+                    strbyte = strPayload.Substring(4, 2)
                     If strbyte <> strLast(3) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -272,7 +272,7 @@ Partial Public Class fclsFormMain
                         Else
                             dblNum = Int((bytX * 256 + bytY) * 0.4884)
                         End If
-                        blnTOpos = False
+                        blnMinus = False
                         If optFollow10v.Checked Then
                             ' For models other than 8v and 15v in 10 V follow mode, the value is
                             ' shifted by 1000 so mid-scale reads zero. A result of zero or more
@@ -281,8 +281,8 @@ Partial Public Class fclsFormMain
                             ' and count 1000 gives 488 - 1000 = -512, shown as "05.12".
                             If gstrModel <> "8v" And gstrModel <> "15v" Then
                                 dblNum = dblNum - 1000
-                                blnTOpos = True
-                                If dblNum < 0 Then blnTOpos = False
+                                blnMinus = True
+                                If dblNum < 0 Then blnMinus = False
                                 dblNum = Math.Abs(dblNum)
                             End If
                         End If
@@ -291,7 +291,7 @@ Partial Public Class fclsFormMain
                         strData = strData.PadLeft(4, "0")
                         strData = strData.Substring(0, 2) & "." & strData.Substring(2, 2)
 
-                        If blnTOpos Then strData = "-" & strData
+                        If blnMinus Then strData = "-" & strData
 
                         lblCommandPos.Text = strData
 
@@ -299,7 +299,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Temperature in Celsius
-                    strbyte = strIntensity.Substring(6, 2)
+                    strbyte = strPayload.Substring(6, 2)
                     If strbyte <> strLast(4) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -331,20 +331,20 @@ Partial Public Class fclsFormMain
                         strLast(4) = strbyte
                     End If
                     'Intensity
-                    strbyte = strIntensity.Substring(8, 2)
+                    strbyte = strPayload.Substring(8, 2)
                     If strbyte <> strLast(5) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
                         bytY = Asc(strbyte.Substring(1, 1))
 
                         ' 0.01465 is about 60/4095, so 0 to 4095 spans -30 to +30, with zero near
-                        ' count 2048. The sign is kept in blnTOpos before Abs, and models not
+                        ' count 2048. The sign is kept in blnMinus before Abs, and models not
                         ' listed keep the unscaled value. For model "20", count 3000 gives 43.95 -
                         ' 30 = 13.95, times 1.333 is 18.595, shown as "18.59".
                         dblNum = (bytX * 256 + bytY) * 0.01465 'Decayed to 30mA
                         dblNum = dblNum - 30
-                        blnTOpos = False
-                        If dblNum < 0 Then blnTOpos = True
+                        blnMinus = False
+                        If dblNum < 0 Then blnMinus = True
                         dblNum = Math.Abs(dblNum)
                         If gstrModel = "8" Then
                             dblNum = dblNum * 0.533
@@ -365,13 +365,13 @@ Partial Public Class fclsFormMain
                         strData = strData.PadLeft(4, "0")
                         strData = strData.Substring(0, strData.Length - 2) & "." & strData.Substring(strData.Length - 2, 2)
 
-                        If blnTOpos Then strData = "-" & strData
+                        If blnMinus Then strData = "-" & strData
 
                         lblCurrentMon.Text = strData
 
                         ' Peaks are kept in the label texts and compared with Val, and this method
                         ' never resets them. A reading of exactly zero goes to the positive side.
-                        If blnTOpos Then
+                        If blnMinus Then
 
                             strMinus = lblPeakMinus.Text
 
@@ -389,7 +389,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Magnetic Intensity Feedback Out
-                    strbyte = strIntensity.Substring(10, 2)
+                    strbyte = strPayload.Substring(10, 2)
                     If strbyte <> strLast(6) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -407,7 +407,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Actual Position
-                    strbyte = strIntensity.Substring(12, 2)
+                    strbyte = strPayload.Substring(12, 2)
                     If strbyte <> strLast(7) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -428,7 +428,7 @@ Partial Public Class fclsFormMain
 
                         End If
 
-                        dblNum = Int(dblNum / singSum)
+                        dblNum = Int(dblNum / sngPosScale)
 
                         strData = dblNum
                         strData = strData.PadLeft(5, "0")
@@ -440,7 +440,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Fault Positions
-                    strbyte = strIntensity.Substring(14, 2)
+                    strbyte = strPayload.Substring(14, 2)
                     If strbyte <> strLast(8) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -533,7 +533,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Input Positions
-                    strbyte = strIntensity.Substring(16, 2)
+                    strbyte = strPayload.Substring(16, 2)
                     If strbyte <> strLast(9) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -620,7 +620,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Output Positions
-                    strbyte = strIntensity.Substring(18, 2)
+                    strbyte = strPayload.Substring(18, 2)
                     If strbyte <> strLast(10) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))
@@ -707,7 +707,7 @@ Partial Public Class fclsFormMain
 
                     End If
                     'Read Error
-                    strbyte = strIntensity.Substring(20, 2)
+                    strbyte = strPayload.Substring(20, 2)
                     If strbyte <> strLast(11) Then
                         ' Only the first byte of this field is shown.
                         strData = Asc(strbyte.Substring(0, 1))
@@ -715,7 +715,7 @@ Partial Public Class fclsFormMain
                         strLast(11) = strbyte
                     End If
                     'Absolute Position
-                    strbyte = strIntensity.Substring(22, 2)
+                    strbyte = strPayload.Substring(22, 2)
                     If strbyte <> strLast(12) Then
 
                         bytX = Asc(strbyte.Substring(0, 1))

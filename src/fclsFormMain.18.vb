@@ -451,10 +451,10 @@ Partial Public Class fclsFormMain
         Dim bytCommand As Byte = &H30                           'for command specifically for version "S"
         ' The read and the reset both send command &H30 with this length.
         Dim bytLength As Byte = &HD                             'if version 'S' minimum length to send!!!
-        Dim bytBytePos(0) As Byte                               'small array for the byte pulled from fault data
+        Dim bytYearLow(0) As Byte                               'small array for the byte pulled from fault data
         Dim bytTemp1(0) As Byte                                 'array for the 1st byte for word variables
         Dim bytTemp2(0) As Byte                                 'array for the 2nd byte for word variables
-        Dim strByte As String = ""                              'byte from fault - F.O.
+        Dim strReply As String = ""                             'reply from fault - F.O.
         Dim lngTemp As Long                                     'another temporary variable
         Dim lngInt9_Year As Integer                             'temporary variable for the year
         Dim strInt0_Day_of_week As String = ""                  'temporary variable for sunday, monday...
@@ -473,21 +473,21 @@ Partial Public Class fclsFormMain
             End If
             ' The flag must be set before OmniRead is called.
             gblnVersionS = True                                 'true if using 'S' firmware; for monitoring actual time
-            OmniRead(bytCommand, bytLength, strByte)
+            OmniRead(bytCommand, bytLength, strReply)
             ' Reply layout by character index: 0 day of week (0 = Sunday), 1 day of month, 3 month
             ' (1 to 12), 4 and 5 year high and low, 6 hour, 7 minute, 8 to 25 nine counters as
             ' high/low byte pairs. A reply shorter than 26 characters makes Substring throw, so
             ' MainErrTrap runs with the display possibly partly updated.
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(1, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(4, 1))
-            bytBytePos = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(5, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(1, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(4, 1))
+            bytYearLow = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(5, 1))
             ' Year is high * 256 + low.
-            lngInt9_Year = bytTemp2(0) * 256 + bytBytePos(0)
+            lngInt9_Year = bytTemp2(0) * 256 + bytYearLow(0)
             ' Format "00" pads single digits, so 5 shows as "05".
-            strInt3_Hour = Format(Asc(strByte.Substring(6, 1)), "00")   'Hour
-            strInt4_Minute = Format(Asc(strByte.Substring(7, 1)), "00") 'Minute
+            strInt3_Hour = Format(Asc(strReply.Substring(6, 1)), "00")   'Hour
+            strInt4_Minute = Format(Asc(strReply.Substring(7, 1)), "00") 'Minute
             ' A value outside 0 to 6 leaves the day name empty.
-            Select Case Asc(strByte.Substring(0, 1))                    'Day of week... Int0
+            Select Case Asc(strReply.Substring(0, 1))                    'Day of week... Int0
                 Case 0
                     strInt0_Day_of_week = "Sunday"
                 Case 1
@@ -504,7 +504,7 @@ Partial Public Class fclsFormMain
                     strInt0_Day_of_week = "Saturday"
             End Select
             ' A value outside 1 to 12 leaves the month name empty.
-            Select Case Asc(strByte.Substring(3, 1))                    'Month... Int1
+            Select Case Asc(strReply.Substring(3, 1))                    'Month... Int1
                 Case 1
                     strInt1_Month = "January"
                 Case 2
@@ -539,8 +539,8 @@ Partial Public Class fclsFormMain
             lblTime.Text = strInt3_Hour & ":" & strInt4_Minute          'timestamp (G,H)
 
             'STEP 2: Format and list the current faults
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(8, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(9, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(8, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(9, 1))
             ' Counters are big-endian: bytes 1 and 44 give 1 * 256 + 44 = 300. Format "####0"
             ' always shows at least one digit, so zero displays as "0".
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
@@ -548,49 +548,49 @@ Partial Public Class fclsFormMain
             ' items, or the assignment throws.
             lstFaultOc.Items(0) = "Motor thermal              " & Format(lngTemp, "####0")   'motor thermal (I,J)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(10, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(11, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(10, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(11, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(1) = "LVDT signal loss           " & Format(lngTemp, "####0")   'LVDT signal loss (K,L)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(12, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(13, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(12, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(13, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(2) = "Over current               " & Format(lngTemp, "####0")   'over current (M,N)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(14, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(15, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(14, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(15, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(3) = "Bus overvoltage            " & Format(lngTemp, "####0")   'Bus overvoltage (O,P)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(16, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(17, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(16, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(17, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(4) = "Bus undervoltage           " & Format(lngTemp, "####0")   'Bus undervoltage (Q,R)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(18, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(19, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(18, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(19, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(5) = "Heatsink overtemperature   " & Format(lngTemp, "####0")   'heatsink overtemperature (S,T)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(20, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(21, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(20, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(21, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(6) = "Command loss               " & Format(lngTemp, "####0")   'command loss (U,V)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(22, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(23, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(22, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(23, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(7) = "Following error            " & Format(lngTemp, "####0")   'following error (W,X)
 
-            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(24, 1))
-            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strByte.Substring(25, 1))
+            bytTemp1 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(24, 1))
+            bytTemp2 = Encoding.GetEncoding(gstrEncoding).GetBytes(strReply.Substring(25, 1))
             lngTemp = bytTemp1(0) * 256 + bytTemp2(0)
             lstFaultOc.Items(8) = "Overload                   " & Format(lngTemp, "####0")   'Overload (Y,Z)
 
             ' Cleared only when all nine counters were parsed without an exception.
             gblnNeeded = False
-            If strByte = "" Then Exit Sub
+            If strReply = "" Then Exit Sub
 
         Catch ex As Exception
             MainErrTrap()

@@ -20,7 +20,7 @@ Partial Public Class fclsFormMain
         Dim strPrintItem As String
         ' Slot 0 is the model, 1 is poles, 2 to 9 are option texts, and 10 to 17 are the outputs
         ' for the eight fault rows in print order.
-        Dim strModel(17) As String
+        Dim strReport(17) As String
         Dim strLine As String
 
         Static s_lPage As Long = 1
@@ -32,167 +32,167 @@ Partial Public Class fclsFormMain
         ' Nothing, which prints blank.
         Select Case gstrModel
             Case "8"
-                strModel(0) = "SV2008-S-S"
+                strReport(0) = "SV2008-S-S"
             Case "8v"
-                strModel(0) = "SV2008-10v"
+                strReport(0) = "SV2008-10v"
             Case "15"
-                strModel(0) = "SV2015-S-S"
+                strReport(0) = "SV2015-S-S"
             Case "15v"
-                strModel(0) = "SV2015-10v"
+                strReport(0) = "SV2015-10v"
             Case "35"
-                strModel(0) = "SV2035-S-S"
+                strReport(0) = "SV2035-S-S"
             Case "20"
-                strModel(0) = "SV4020-S-S"
+                strReport(0) = "SV4020-S-S"
             Case "50"
-                strModel(0) = "SV4050-S-S"
+                strReport(0) = "SV4050-S-S"
             Case "75"
-                strModel(0) = "SV4075-S-S"
+                strReport(0) = "SV4075-S-S"
         End Select
 
-        strModel(1) = nudMPoles.Value.ToString
+        strReport(1) = nudMPoles.Value.ToString
 
         If mnuDuplex.Checked Then
-            strModel(2) = "Enabled"
+            strReport(2) = "Enabled"
         Else
-            strModel(2) = "Disabled"
+            strReport(2) = "Disabled"
         End If
 
         ' Select Case True takes the first checked option. If none is checked, the slot stays
         ' Nothing and prints blank.
         Select Case True
             Case optHomeRet.Checked
-                strModel(3) = "Retract"
+                strReport(3) = "Retract"
             Case optHomeExt.Checked
-                strModel(3) = "Extend"
+                strReport(3) = "Extend"
         End Select
 
         ' The box and the printed word are inverted: a checked chkResZero prints "Disabled".
         If chkResZero.Checked Then
-            strModel(4) = "Disabled"
+            strReport(4) = "Disabled"
         Else
-            strModel(4) = "Enabled"
+            strReport(4) = "Enabled"
         End If
 
         Select Case True
             Case optHomeStall.Checked
-                strModel(5) = "Home to stall"
+                strReport(5) = "Home to stall"
             Case optHomeLimit.Checked
-                strModel(5) = "Home to limit switch"
+                strReport(5) = "Home to limit switch"
             Case optHomeStallLimit.Checked
-                strModel(5) = "Home to stall w/limit switch"
+                strReport(5) = "Home to stall w/limit switch"
             Case optHomeLVDT.Checked
-                strModel(5) = "Home using LVDT feedback"
+                strReport(5) = "Home using LVDT feedback"
         End Select
 
         Select Case True
             Case opt4maRet.Checked
-                strModel(6) = "Retract"
+                strReport(6) = "Retract"
             Case opt4maExt.Checked
-                strModel(6) = "Extend"
+                strReport(6) = "Extend"
         End Select
 
         Select Case True
             Case optFollow420.Checked
-                strModel(7) = optFollow420.Text
+                strReport(7) = optFollow420.Text
             Case optFollow10v.Checked
-                strModel(7) = optFollow10v.Text
+                strReport(7) = optFollow10v.Text
         End Select
         ' When optFollow420 is disabled, the source prints as direct serial whichever follow
         ' option is checked.
         If Not optFollow420.Enabled Then
-            strModel(7) = "direct serial"
+            strReport(7) = "direct serial"
         End If
 
         Select Case True
             Case optFailRet.Checked
-                strModel(8) = "Full retract"
+                strReport(8) = "Full retract"
             Case optFailExt.Checked
-                strModel(8) = "Full extend"
+                strReport(8) = "Full extend"
             Case optFailHold.Checked
-                strModel(8) = "Hold position"
+                strReport(8) = "Hold position"
             Case optFailDisengage.Checked
-                strModel(8) = "Disengage"
+                strReport(8) = "Disengage"
         End Select
 
         If chkTorque.Checked Then
-            strModel(9) = "go to torque mode w/warning"
+            strReport(9) = "go to torque mode w/warning"
         Else
-            strModel(9) = "warning only"
+            strReport(9) = "warning only"
         End If
 
         ' Each fault row joins up to three outputs in a fixed order. All three give "Fault relay,
         ' TB2-5, TB2-4"; only the first two leave a trailing ", "; none leaves the slot Nothing.
         If chkFltOutput11.Checked = True Then
-            strModel(10) = "Fault relay, "
+            strReport(10) = "Fault relay, "
         End If
         If chkFltOutput12.Checked = True Then
-            strModel(10) = strModel(10) & "TB2-5, "
+            strReport(10) = strReport(10) & "TB2-5, "
         End If
         If chkFltOutput13.Checked = True Then
-            strModel(10) = strModel(10) & "TB2-4"
+            strReport(10) = strReport(10) & "TB2-4"
         End If
         If chkFltOutput21.Checked = True Then
-            strModel(11) = "Fault relay, "
+            strReport(11) = "Fault relay, "
         End If
         If chkFltOutput22.Checked = True Then
-            strModel(11) = strModel(11) & "TB2-5, "
+            strReport(11) = strReport(11) & "TB2-5, "
         End If
         If chkFltOutput23.Checked = True Then
-            strModel(11) = strModel(11) & "TB2-4"
+            strReport(11) = strReport(11) & "TB2-4"
         End If
         If chkFltOutput31.Checked = True Then
-            strModel(12) = "Fault relay, "
+            strReport(12) = "Fault relay, "
         End If
         If chkFltOutput32.Checked = True Then
-            strModel(12) = strModel(12) & "TB2-5, "
+            strReport(12) = strReport(12) & "TB2-5, "
         End If
         If chkFltOutput33.Checked = True Then
-            strModel(12) = strModel(12) & "TB2-4"
+            strReport(12) = strReport(12) & "TB2-4"
         End If
         If chkFltOutput41.Checked = True Then
-            strModel(13) = "Fault relay, "
+            strReport(13) = "Fault relay, "
         End If
         If chkFltOutput42.Checked = True Then
-            strModel(13) = strModel(13) & "TB2-5, "
+            strReport(13) = strReport(13) & "TB2-5, "
         End If
         If chkFltOutput43.Checked = True Then
-            strModel(13) = strModel(13) & "TB2-4"
+            strReport(13) = strReport(13) & "TB2-4"
         End If
         If chkFltOutput51.Checked = True Then
-            strModel(14) = "Fault relay, "
+            strReport(14) = "Fault relay, "
         End If
         If chkFltOutput52.Checked = True Then
-            strModel(14) = strModel(14) & "TB2-5, "
+            strReport(14) = strReport(14) & "TB2-5, "
         End If
         If chkFltOutput53.Checked = True Then
-            strModel(14) = strModel(14) & "TB2-4"
+            strReport(14) = strReport(14) & "TB2-4"
         End If
         If chkFltOutput61.Checked = True Then
-            strModel(15) = "Fault relay, "
+            strReport(15) = "Fault relay, "
         End If
         If chkFltOutput62.Checked = True Then
-            strModel(15) = strModel(15) & "TB2-5, "
+            strReport(15) = strReport(15) & "TB2-5, "
         End If
         If chkFltOutput63.Checked = True Then
-            strModel(15) = strModel(15) & "TB2-4"
+            strReport(15) = strReport(15) & "TB2-4"
         End If
         If chkFltOutput71.Checked = True Then
-            strModel(16) = "Fault relay, "
+            strReport(16) = "Fault relay, "
         End If
         If chkFltOutput72.Checked = True Then
-            strModel(16) = strModel(16) & "TB2-5, "
+            strReport(16) = strReport(16) & "TB2-5, "
         End If
         If chkFltOutput73.Checked = True Then
-            strModel(16) = strModel(16) & "TB2-4"
+            strReport(16) = strReport(16) & "TB2-4"
         End If
         If chkFltOutput81.Checked = True Then
-            strModel(17) = "Fault relay, "
+            strReport(17) = "Fault relay, "
         End If
         If chkFltOutput82.Checked = True Then
-            strModel(17) = strModel(17) & "TB2-5, "
+            strReport(17) = strReport(17) & "TB2-5, "
         End If
         If chkFltOutput83.Checked = True Then
-            strModel(17) = strModel(17) & "TB2-4"
+            strReport(17) = strReport(17) & "TB2-4"
         End If
 
         ' Each call draws one page. strPrintItem is always rebuilt from empty, and all slots are
@@ -200,13 +200,13 @@ Partial Public Class fclsFormMain
         Select Case s_lPage
             Case 1
                 strPrintItem = "<- Unit information ->" & strLine
-                strPrintItem = strPrintItem & " Model number          : " & strModel(0) & strLine
+                strPrintItem = strPrintItem & " Model number          : " & strReport(0) & strLine
                 strPrintItem = strPrintItem & " Firmware version      : " & lblVersion.Text & strLine
                 strPrintItem = strPrintItem & " Unit ID number        : " & txtIDNumber.Text & strLine
                 strPrintItem = strPrintItem & " Valve stroke(in)      : " & txtStroke.Text & strLine
                 strPrintItem = strPrintItem & " Screw lead            : " & txtLead.Text & strLine
-                strPrintItem = strPrintItem & " Motor poles           : " & strModel(1) & strLine
-                strPrintItem = strPrintItem & " Duplex operation      : " & strModel(2) & strLine
+                strPrintItem = strPrintItem & " Motor poles           : " & strReport(1) & strLine
+                strPrintItem = strPrintItem & " Duplex operation      : " & strReport(2) & strLine
                 strPrintItem = strPrintItem & strLine
                 strPrintItem = strPrintItem & "<- Tuning Setup ->" & strLine
                 strPrintItem = strPrintItem & " Extend speed(in/sec)  : " & lblSpdExt.Text & strLine
@@ -222,39 +222,39 @@ Partial Public Class fclsFormMain
                 strPrintItem = strPrintItem & " Offset((+/-)%)        : " & lblOffset.Text & strLine
                 strPrintItem = strPrintItem & strLine
                 strPrintItem = strPrintItem & "<- Home Setup ->" & strLine
-                strPrintItem = strPrintItem & " Home direction        : " & strModel(3) & strLine
+                strPrintItem = strPrintItem & " Home direction        : " & strReport(3) & strLine
                 strPrintItem = strPrintItem & " Home offset(in)       : " & lblOffsetHome.Text & strLine
-                strPrintItem = strPrintItem & " Use resolver 0 offset : " & strModel(4) & strLine
-                strPrintItem = strPrintItem & " Home mode             : " & strModel(5) & strLine
+                strPrintItem = strPrintItem & " Use resolver 0 offset : " & strReport(4) & strLine
+                strPrintItem = strPrintItem & " Home mode             : " & strReport(5) & strLine
                 strPrintItem = strPrintItem & " Home current(amp)     : " & lblCurrentHome.Text & strLine
                 strPrintItem = strPrintItem & " Home speed(in/sec)    : " & lblSpdHome.Text & strLine
                 strPrintItem = strPrintItem & " LVDT retract position : " & lblPositionRet.Text & strLine
                 strPrintItem = strPrintItem & " LVDT extend position  : " & lblPositionExt.Text & strLine
                 strPrintItem = strPrintItem & strLine
                 strPrintItem = strPrintItem & "<- Command Setup ->" & strLine
-                strPrintItem = strPrintItem & " Command direction     : " & strModel(6) & strLine
-                strPrintItem = strPrintItem & " Command source        :" & strModel(7) & strLine
-                strPrintItem = strPrintItem & " LOC fail position     : " & strModel(8) & strLine
+                strPrintItem = strPrintItem & " Command direction     : " & strReport(6) & strLine
+                strPrintItem = strPrintItem & " Command source        :" & strReport(7) & strLine
+                strPrintItem = strPrintItem & " LOC fail position     : " & strReport(8) & strLine
                 strPrintItem = strPrintItem & " LOC move speed(in/sec): " & lblSpdMoveLOR.Text & strLine
                 strPrintItem = strPrintItem & " Emergency position(in): " & lblPositionEmg.Text & strLine
                 strPrintItem = strPrintItem & " Upper travel cutoff   : " & lblCutoffUT.Text & strLine
                 strPrintItem = strPrintItem & " Lower travel cutoff   : " & lblCutoffLT.Text & strLine
                 strPrintItem = strPrintItem & " Seating current       : " & lblCurrentSeat.Text & strLine
-                strPrintItem = strPrintItem & " Travel cutoff exceeded: " & strModel(9) & strLine
+                strPrintItem = strPrintItem & " Travel cutoff exceeded: " & strReport(9) & strLine
                 strPrintItem = strPrintItem & strLine
                 strPrintItem = strPrintItem & "<- Fault Setup ->" & strLine
                 strPrintItem = strPrintItem & " Following error(%)    : " & lblFollowError.Text & strLine
                 strPrintItem = strPrintItem & " Fault delay(sec)      : " & lblFaultDelay.Text & strLine
                 strPrintItem = strPrintItem & strLine
                 strPrintItem = strPrintItem & "< Fault Output Assignment >" & strLine
-                strPrintItem = strPrintItem & " Overload after 1 sec  : " & strModel(10) & strLine
-                strPrintItem = strPrintItem & " Watchdog timer        : " & strModel(11) & strLine
-                strPrintItem = strPrintItem & " Upper travel cutoff   : " & strModel(12) & strLine
-                strPrintItem = strPrintItem & " Lower travel cutoff   : " & strModel(13) & strLine
-                strPrintItem = strPrintItem & " Following error       : " & strModel(14) & strLine
-                strPrintItem = strPrintItem & " Heatsink overtemp.    : " & strModel(15) & strLine
-                strPrintItem = strPrintItem & " Loss of LVDT feedback : " & strModel(16) & strLine
-                strPrintItem = strPrintItem & " Loss of reference     : " & strModel(17) & strLine
+                strPrintItem = strPrintItem & " Overload after 1 sec  : " & strReport(10) & strLine
+                strPrintItem = strPrintItem & " Watchdog timer        : " & strReport(11) & strLine
+                strPrintItem = strPrintItem & " Upper travel cutoff   : " & strReport(12) & strLine
+                strPrintItem = strPrintItem & " Lower travel cutoff   : " & strReport(13) & strLine
+                strPrintItem = strPrintItem & " Following error       : " & strReport(14) & strLine
+                strPrintItem = strPrintItem & " Heatsink overtemp.    : " & strReport(15) & strLine
+                strPrintItem = strPrintItem & " Loss of LVDT feedback : " & strReport(16) & strLine
+                strPrintItem = strPrintItem & " Loss of reference     : " & strReport(17) & strLine
 
                 'Print information...
                 e.Graphics.DrawString(strPrintItem, fntPrintFont, Brushes.Black, 20, 30)
@@ -322,12 +322,12 @@ Partial Public Class fclsFormMain
     Private Sub txtLead_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLead.LostFocus
         'Make sure the value is formatted to appropriate decimal places
         Dim lCtr As Byte
-        Dim strMask As String = ""
+        Dim strLead As String = ""
         Dim sngValue As Single
 
         'Format entered value so that it is a valid number
-        FormatNumber(Me.txtLead.Text, strMask)
-        sngValue = Val(strMask)
+        FormatNumber(Me.txtLead.Text, strLead)
+        sngValue = Val(strLead)
         Me.txtLead.Text = sngValue.ToString("0.000")
 
         'Recalc the high speed limits when value is changed.
@@ -353,7 +353,7 @@ Partial Public Class fclsFormMain
         Dim byteLength As Byte
         Dim crcValue As String
         Dim checkString As String
-        Dim strBlank As String = ""
+        Dim strCalcCRC As String = ""
 
         ' Events can still arrive after the port is closed; reading then would throw.
         If srlPort.IsOpen = False Then Exit Sub
@@ -390,13 +390,13 @@ Partial Public Class fclsFormMain
         'Removes echo characters from the string
         checkString = gstrRxd.Substring(0 + gbytEcho, byteLength - gbytEcho)
 
-        ' strBlank starts empty and is compared after this call with the received CRC. The check
+        ' strCalcCRC starts empty and is compared after this call with the received CRC. The check
         ' covers only the text after the echo; e.g. with gbytEcho 3 and 10 characters, it covers
         ' characters 3 to 7.
-        CRC16(checkString, strBlank)
+        CRC16(checkString, strCalcCRC)
 
         ' If an incorrect CRC is retrieved...
-        If crcValue <> strBlank Then
+        If crcValue <> strCalcCRC Then
             ' gblnWaiting is left set on a bad CRC, so only a valid reply ends the wait.
             gblnOkCRC = False
         Else
