@@ -134,8 +134,6 @@ Partial Public Class fclsFormMain
 
         Dim lngI As Byte                                            'multi-purpose counter
         Dim lngJ As Integer                                         'retry counter
-        Dim bytCommand As Byte                                      'for outgoing command byte
-        Dim bytLength As Byte                                       'length for status
         Dim strCommand As String                                    'outgoing command string
         Dim strIDNumber As String                                   'number of each drive formatted like: '01', '44', etc.
         Dim strEcho As String = ""                                  'expected echo string
@@ -204,8 +202,6 @@ Partial Public Class fclsFormMain
             Select Case gstrVersion                                     'which version to run
                 Case "S"                                            'version S scan routine here
 
-                    bytCommand = &H3F                               'query drive command
-                    bytLength = 1                                   'length for status
                     gblnVersionS = True                             'true if using 'S' firmware
                     'look for Version S drives
                     For lngI = 1 To &H32 Step 1                     'for each incremented ID number, first HEX, then convert to string
@@ -220,7 +216,7 @@ Partial Public Class fclsFormMain
                             .Refresh()                              'a leave event from txtIDNumber, sets new ID number in
                         End With                                    'globals. . .
 
-                        Call OmniRead(bytCommand, bytLength, strEcho)
+                        Call OmniRead(&H3F, 1, strEcho)             'query drive command
                         'Version S scan
 
                         If strEcho <> "" Then                       'if an echo was received, then the drive was found
@@ -448,9 +444,6 @@ Partial Public Class fclsFormMain
         End If
 
         'some local variables
-        Dim bytCommand As Byte = &H30                           'for command specifically for version "S"
-        ' The read and the reset both send command &H30 with this length.
-        Dim bytLength As Byte = &HD                             'if version 'S' minimum length to send!!!
         Dim bytYearLow(0) As Byte                               'small array for the byte pulled from fault data
         Dim bytTemp1(0) As Byte                                 'array for the 1st byte for word variables
         Dim bytTemp2(0) As Byte                                 'array for the 2nd byte for word variables
@@ -473,7 +466,7 @@ Partial Public Class fclsFormMain
             End If
             ' The flag must be set before OmniRead is called.
             gblnVersionS = True                                 'true if using 'S' firmware; for monitoring actual time
-            OmniRead(bytCommand, bytLength, strReply)
+            OmniRead(&H30, &HD, strReply)
             ' Reply layout by character index: 0 day of week (0 = Sunday), 1 day of month, 3 month
             ' (1 to 12), 4 and 5 year high and low, 6 hour, 7 minute, 8 to 25 nine counters as
             ' high/low byte pairs. A reply shorter than 26 characters makes Substring throw, so
@@ -611,10 +604,6 @@ Partial Public Class fclsFormMain
             Exit Sub                                                    'in an inappropriate situation, so:EXIT
         End If
 
-        ' Same command and length as the read, so the drive receives a packet in the same 26-byte
-        ' layout the read decodes.
-        Dim bytCommand As Byte = &H30                                   'for command specifically for version "S"
-        Dim bytLength As Byte = &HD                                     'if version 'S' minimum length to send!!!
         Dim blnCurrentID As Boolean = True                              'True if user happy with current number
         Dim bytTemp(7) As Byte                                          'array to build outgoing strings
         Dim lngI As Integer = 0                                         'multi-purpose variable
@@ -667,7 +656,9 @@ Partial Public Class fclsFormMain
 
             Loop
 
-            Call OmniSend(bytCommand, bytLength, strPacket)
+            ' Same command and length as the read, so the drive receives a packet in the same
+            ' 26-byte layout the read decodes.
+            Call OmniSend(&H30, &HD, strPacket)
             ' The prompt is turned off so the follow-up read does not ask again. It is turned back
             ' on only if it was on before.
             mnuIDPrompt.Checked = False                                 'disable the ID number prompt taken care of here
