@@ -26,7 +26,6 @@ Partial Public Class fclsFormMain
         Dim dblNum As Double
         Dim bytTemp() As Byte
         Dim dblTime As Double
-        Dim varArray(2) As Integer
         Dim bytID As Integer
         Dim bytNum As Integer
         Dim bytReadTo As Integer
@@ -34,10 +33,7 @@ Partial Public Class fclsFormMain
         Dim singTemp, sngPosScale As Single
         Dim strRaw As String
         Dim strSign As String
-        Dim strPrevious As String
         Dim strPayload As String
-        Dim strMinus As String
-        Dim strPlus As String
         Dim strLast(12) As String
 
         Dim strData As String
@@ -53,9 +49,6 @@ Partial Public Class fclsFormMain
         ' This is the reply length awaited over RS485, and the RS232 branch below overrides it.
         bytReadTo = 29   'Normal return @ RS485
 
-        strMinus = "00.00"
-        strPlus = "00.00"
-        strPrevious = ""
         strCRC = ""
 
         strData = ""
@@ -373,15 +366,11 @@ Partial Public Class fclsFormMain
                         ' never resets them. A reading of exactly zero goes to the positive side.
                         If blnMinus Then
 
-                            strMinus = lblPeakMinus.Text
-
-                            If Val(strData) < Val(strMinus) Then lblPeakMinus.Text = strData
+                            If Val(strData) < Val(lblPeakMinus.Text) Then lblPeakMinus.Text = strData
 
                         Else
 
-                            strPlus = lblPeakPlus.Text
-
-                            If Val(strData) > Val(strPlus) Then lblPeakPlus.Text = strData
+                            If Val(strData) > Val(lblPeakPlus.Text) Then lblPeakPlus.Text = strData
 
                         End If
 

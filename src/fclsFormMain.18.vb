@@ -138,7 +138,6 @@ Partial Public Class fclsFormMain
         Dim strIDNumber As String                                   'number of each drive formatted like: '01', '44', etc.
         Dim strEcho As String = ""                                  'expected echo string
         Dim bytTemp(8) As Byte                                      'array to build outgoing strings
-        Dim intTemp As Integer                                      'integer (used to hold ASCII strings)
 
         Dim intNumFound As Integer                                  'number of drives found
 
@@ -220,8 +219,6 @@ Partial Public Class fclsFormMain
                         'Version S scan
 
                         If strEcho <> "" Then                       'if an echo was received, then the drive was found
-                            strIDNumber = Hex(lngI)                 'first HEX
-                            strIDNumber = strIDNumber.PadLeft(2, "0") 'convert decimal to string
                             lstDriveID.Items.Add(strIDNumber)       'add it to the list of found drives
                             intNumFound = intNumFound + 1           'keep track of the number found
                             lblNumFound.Text = intNumFound.ToString 'place number in the message
@@ -259,8 +256,7 @@ Partial Public Class fclsFormMain
                             ' The address byte is the ID plus &H90: ID 3 gives &H93 and ID &HF
                             ' gives &H9F. The highest value is &H9F, so the &HFF mask never
                             ' changes it.
-                            intTemp = CInt(lngI) + &H90
-                            bytTemp(0) = CByte(intTemp And &HFF)
+                            bytTemp(0) = CByte((lngI + &H90) And &HFF)
                             bytTemp(1) = &H52                                   'fill buffer with command: read register r command
                             bytTemp(2) = &H56                                   'fill buffer with command: read register v command
                             bytTemp(3) = &HD                                    'fill buffer with command: terminator
@@ -583,7 +579,6 @@ Partial Public Class fclsFormMain
 
             ' Cleared only when all nine counters were parsed without an exception.
             gblnNeeded = False
-            If strReply = "" Then Exit Sub
 
         Catch ex As Exception
             MainErrTrap()

@@ -388,7 +388,7 @@ Partial Public Class fclsFormMain
         crcValue = gstrRxd.Substring(byteLength, 2)
 
         'Removes echo characters from the string
-        checkString = gstrRxd.Substring(0 + gbytEcho, byteLength - gbytEcho)
+        checkString = gstrRxd.Substring(gbytEcho, byteLength - gbytEcho)
 
         ' strCalcCRC starts empty and is compared after this call with the received CRC. The check
         ' covers only the text after the echo; e.g. with gbytEcho 3 and 10 characters, it covers
