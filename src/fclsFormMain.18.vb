@@ -339,7 +339,7 @@ Partial Public Class fclsFormMain
 
         If lstDriveID.SelectedItem Is Nothing Then Exit Sub                             'nothing selected
         txtIDNumber.Text = lstDriveID.SelectedItem.ToString                             'write value from list to current ID
-        StatusBar1.Panels(2).Text = "  Current Unit ID# " & txtIDNumber.Text & "   "   'set textbox statusbar
+        sbpPanel2.Text = "  Current Unit ID# " & txtIDNumber.Text & "   "              'set textbox statusbar
 
     End Sub
 
@@ -410,7 +410,7 @@ Partial Public Class fclsFormMain
 
         ' Writes the padded form back, so "A" is shown as "0A".
         txtIDNumber.Text = strTemp
-        StatusBar1.Panels(2).Text = "Current ID number:" & strTemp      'inform the user
+        sbpPanel2.Text = "Current ID number:" & strTemp                 'inform the user
         'complete the change
     End Sub
 

@@ -495,7 +495,7 @@ Partial Public Class fclsFormMain
         If Me.txtIDNumber.Text = "99" Then
             Me.txtIDNumber.Text = "09"
         End If
-        Me.StatusBar1.Panels.Item(2).Text = "  Current Unit ID# 09 "
+        Me.sbpPanel2.Text = "  Current Unit ID# 09 "
         gstrVersion = "R"
 
         ScaleAll()
@@ -508,7 +508,7 @@ Partial Public Class fclsFormMain
         If Me.txtIDNumber.Text = "09" Then
             Me.txtIDNumber.Text = "99"
         End If
-        Me.StatusBar1.Panels.Item(2).Text = "  Current Unit ID# 99 "
+        Me.sbpPanel2.Text = "  Current Unit ID# 99 "
         gstrVersion = "S"
 
         ScaleAll()
