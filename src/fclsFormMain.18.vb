@@ -5,17 +5,11 @@ Imports System.Text
 Partial Public Class fclsFormMain
     Inherits System.Windows.Forms.Form
 
-    'Globals for form
-    'When the resonse from the drive fits the 'Hex'
-    'convention, then the gbytecho is triggered to 0 .
-    'then convert into another to be Hex standard
-
     '  Stop monitoring.
     Private Sub btnMonStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles btnMonStop.Click
 
-        ' Sets the same flag the scan loop polls, so any click on this button during a scan also
-        ' ends the scan at its next check.
+        ' Sets the flag the monitor loop polls, so a click ends monitoring at its next check.
         gblnStopped = True
 
     End Sub
@@ -211,9 +205,9 @@ Partial Public Class fclsFormMain
                         strIDNumber = Hex(lngI)                     'first HEX
                         strIDNumber = strIDNumber.PadLeft(2, "0")   'fill 0 char before number for example "3" will be "03"
                         With txtIDNumber                            'display ID number currently being looked at
-                            .Text = strIDNumber                     'NOTE: Writing this to the textbox automatically fires
-                            .Refresh()                              'a leave event from txtIDNumber, sets new ID number in
-                        End With                                    'globals. . .
+                            .Text = strIDNumber                     'OmniRead takes the ID from this text box
+                            .Refresh()
+                        End With
 
                         Call OmniRead(&H3F, 1, strEcho)             'query drive command
                         'Version S scan
@@ -226,7 +220,7 @@ Partial Public Class fclsFormMain
                         ' DoEvents lets a pending Stop click run and set gblnStopped. The flag is
                         ' checked once per ID, so a stop takes effect only after the current ID's
                         ' exchange ends.
-                        Application.DoEvents()                      'halt here until done receiving or until halt is clicked
+                        Application.DoEvents()
                         If gblnStopped Then Exit For                'if stop is clicked then happens here, terminate
                     Next lngI
 
@@ -240,9 +234,9 @@ Partial Public Class fclsFormMain
                         gblnReceived = False                        'make false
                         strIDNumber = "0" & Hex(lngI)               'first HEX
                         With txtIDNumber                            'display ID number currently being looked at
-                            .Text = strIDNumber                     'NOTE: Writing this to the textbox automatically
-                            .Refresh()                              'fires a leave event from txtIDNumber, sets new
-                        End With                                    'ID number in globals:
+                            .Text = strIDNumber
+                            .Refresh()
+                        End With
 
                         ' Each ID gets at most 2 attempts, counted by lngJ.
                         Do                                                      'read it in if the answer is correct
@@ -251,8 +245,8 @@ Partial Public Class fclsFormMain
                                 .DiscardOutBuffer()                             ' -
                                 ' 5 reply bytes plus any echo: the threshold is 5 without echo and
                                 ' 9 over RS232.
-                                .ReceivedBytesThreshold = 5 + gbytEcho          'it triggers here soon as 'gbytEcho' bytes are
-                            End With                                            'received. S firmware will get a response
+                                .ReceivedBytesThreshold = 5 + gbytEcho
+                            End With
                             ' The address byte is the ID plus &H90: ID 3 gives &H93 and ID &HF
                             ' gives &H9F. The highest value is &H9F, so the &HFF mask never
                             ' changes it.
@@ -282,7 +276,7 @@ Partial Public Class fclsFormMain
 
                         ' Resets the counter so the next ID gets its full 2 attempts.
                         lngJ = 0                                        'prepare for next attempt, for a for/next loop
-                        Application.DoEvents()                          'halt here until done receiving or until halt is clicked
+                        Application.DoEvents()
                         If gblnStopped Then Exit For                    'if stop is clicked then happens here, terminate
                         ' Changing the loop variable inside the For shifts the sequence. After ID
                         ' 8 the counter becomes 9 and Next moves it to 10, so ID 9 is never
@@ -300,11 +294,11 @@ Partial Public Class fclsFormMain
             If lstDriveID.Items.Count <> 0 Then txtIDNumber.Text = lstDriveID.Items(0).ToString
 
             If srlPort.IsOpen Then srlPort.Close()                  'serial port is closed
-            lblMainStatus.Text = "<<Scan complete."                 'to say Main Started
+            lblMainStatus.Text = "<<Scan complete."
             Cursor.Current = Cursors.Default                        'change mouse icon to default
 
         Catch ex As Exception                                       'error trap
-            MainErrTrap()                                           'Sub from modGlobals
+            MainErrTrap()
 
         Finally
             ' This block runs on every exit path, including after an exception handled by
@@ -418,7 +412,7 @@ Partial Public Class fclsFormMain
 
 #Region "FAULT/F.O."
 
-    '  Handles a tab change within tab control; forces a drive stop by hitting the Monitor Tab's Stop button
+    '  Handles a tab change within tab control; forces a monitor stop by hitting the Monitor Tab's Stop button
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles TabControl1.SelectedIndexChanged
 

@@ -523,7 +523,7 @@ Partial Public Class fclsFormMain
 
 #Region "Monitor drive tab"
     ''' <summary>
-    ''' Monitoring is stopped through the Stop button so its own click handler does the shutdown.
+    ''' Monitoring is stopped through the Stop button so the monitor loop does the shutdown.
     ''' </summary>
     Private Sub tpgMonDrive_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tpgMonDrive.Leave
         'Disable monitoring when leaving tab.
