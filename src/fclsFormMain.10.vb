@@ -38,16 +38,16 @@ Partial Public Class fclsFormMain
 
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(8, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(9, 1))
-        Dim lngD1 As Long = abData(0) * 256 + abData1(0)
+        Dim lngWord As Long = abData(0) * 256 + abData1(0)
         ' Round trip through a 4-digit hex literal, which Val reads as a signed 16-bit value: raw
         ' 0xFFFF becomes -1 and 0x8000 becomes -32768. This lets a saved offset be negative, which
         ' a plain high*256+low assignment never gives.
-        hsbOffset.Value = Val("&H" & Hex(lngD1))
+        hsbOffset.Value = Val("&H" & Hex(lngWord))
 
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(14, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(15, 1))
-        lngD1 = abData(0) * 256 + abData1(0)
-        hsbOffsetHome.Value = Val("&H" & Hex(lngD1))
+        lngWord = abData(0) * 256 + abData1(0)
+        hsbOffsetHome.Value = Val("&H" & Hex(lngWord))
 
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(21, 1))
         If BitSet(abData1(0)).ToString.Substring(4, 1) = "1" Then
@@ -313,24 +313,24 @@ Partial Public Class fclsFormMain
 
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(62, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(63, 1))
-        lngD1 = abData(0) * 256 + abData1(0)
+        lngWord = abData(0) * 256 + abData1(0)
 
-        Dim intD3 As Integer
-        Dim sngD4 As Single
+        Dim intThousandths As Integer
+        Dim sngDistance As Single
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(64, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(65, 1))
-        intD3 = abData(0) * 256 + abData1(0)
+        intThousandths = abData(0) * 256 + abData1(0)
         ' Stroke is a whole part (62-63) plus thousandths (64-65): 12 and 500 give 12.500. A
         ' thousandths field over 999 carries into the whole part: 1500 adds 1.5.
-        sngD4 = lngD1 + (intD3 / 1000)
-        txtStroke.Text = Format(sngD4, "00.000")
+        sngDistance = lngWord + (intThousandths / 1000)
+        txtStroke.Text = Format(sngDistance, "00.000")
 
-        Dim sngD5 As Single
+        Dim sngLead As Single
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(66, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(67, 1))
         ' Lead is stored in thousandths: 2540 shows as 2.540.
-        sngD5 = (CSng(abData(0) * 256 + abData1(0)) / 1000)
-        txtLead.Text = Format(sngD5, "0.000")
+        sngLead = (CSng(abData(0) * 256 + abData1(0)) / 1000)
+        txtLead.Text = Format(sngLead, "0.000")
 
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(68, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(69, 1))
@@ -401,7 +401,7 @@ Partial Public Class fclsFormMain
         ReDim abCommand(0 To 6 + strDataset.Length)
         Dim abData() As Byte
         ReDim abData(0 To strDataset.Length - 1)
-        Dim lngTimeStart As Double
+        Dim dblDeadline As Double
         Dim strCRC As String = ""
         Dim strCompleteCommand As String
         Dim strNoCRC As String = ""
@@ -471,10 +471,10 @@ Partial Public Class fclsFormMain
                 Do Until srlPort.BytesToWrite = 0
                 Loop
                 ' A fixed 0.2 s busy wait without DoEvents; the form does not repaint during it.
-                lngTimeStart = DateAndTime.Timer + 0.2
-                Do Until TimeUp(lngTimeStart)
+                dblDeadline = DateAndTime.Timer + 0.2
+                Do Until TimeUp(dblDeadline)
                 Loop
-                lngTimeStart = DateAndTime.Timer + 0.5
+                dblDeadline = DateAndTime.Timer + 0.5
                 ' DoEvents keeps the UI responsive while up to 0.5 s passes. This loop only polls
                 ' gblnWaiting; other code must clear it.
                 Do
@@ -482,7 +482,7 @@ Partial Public Class fclsFormMain
                     If gblnWaiting = False Then
                         Exit Do
                     End If
-                Loop Until TimeUp(lngTimeStart)
+                Loop Until TimeUp(dblDeadline)
                 WaitOKCRC()
 
                 If srlPort.IsOpen = False Then
@@ -509,9 +509,9 @@ Partial Public Class fclsFormMain
 
         Dim bytDataLength As Byte
         Dim bytType As Byte = 3
-        Dim strRxCommand As String
+        Dim strRequest As String
         Dim abCommand() As Byte
-        Dim lngTimeStart As Double
+        Dim dblDeadline As Double
         Dim abCommand0 As Integer = Val("&H" & txtIDNumber.Text)
         Dim strCRC As String = ""
         ReDim abCommand(0 To 5)
@@ -542,8 +542,8 @@ Partial Public Class fclsFormMain
             abCommand(3) = bytStartAddr
             abCommand(4) = 0
             abCommand(5) = bytRegisters
-            strRxCommand = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(abCommand, 0, 6)
-            CRC16(strRxCommand, strCRC)
+            strRequest = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(abCommand, 0, 6)
+            CRC16(strRequest, strCRC)
             ' The reply is ID, function and byte count (3 bytes), then data, then 2 CRC bytes,
             ' plus any echo. Ten registers over RS232 make 20+5+8 = 33 bytes.
             srlPort.ReceivedBytesThreshold = CShort(bytDataLength + 5 + gbytEcho)
@@ -558,11 +558,11 @@ Partial Public Class fclsFormMain
                     .DiscardOutBuffer()
                 End With
 
-                srlPort.Write(strRxCommand & strCRC)
+                srlPort.Write(strRequest & strCRC)
                 Do Until srlPort.BytesToWrite = 0
                 Loop
 
-                lngTimeStart = DateAndTime.Timer + 0.5
+                dblDeadline = DateAndTime.Timer + 0.5
                 ' Unlike OmniSend, this loop does not pump UI messages, so only code that does not
                 ' need the UI thread can clear gblnWaiting before the 0.5 s runs out.
                 Do
@@ -570,7 +570,7 @@ Partial Public Class fclsFormMain
                         Exit Do
                     End If
 
-                Loop Until TimeUp(lngTimeStart)
+                Loop Until TimeUp(dblDeadline)
 
                 ' Scans skip WaitOKCRC and stop after one attempt, even with a bad CRC.
                 If gblnFromScan = False Then
