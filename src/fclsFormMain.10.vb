@@ -50,7 +50,7 @@ Partial Public Class fclsFormMain
         hsbOffsetHome.Value = Val("&H" & Hex(lngWord))
 
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(21, 1))
-        If BitSet(abData1(0)).ToString.Substring(4, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(4, 1) = "1" Then
             chkResZero.Checked = True
         Else
             chkResZero.Checked = False
@@ -109,7 +109,7 @@ Partial Public Class fclsFormMain
 
         ' BitSet char 0 overrides the two-bit homing mode in chars 4-5; those bits are only read
         ' when char 0 is "0".
-        If BitSet(abData1(0)).ToString.Substring(0, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(0, 1) = "1" Then
             optHomeStallLimit.Checked = True
         Else
             Select Case BitSet(abData1(0)).Substring(4, 2)
@@ -124,7 +124,7 @@ Partial Public Class fclsFormMain
             End Select
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(1, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(1, 1) = "1" Then
             optFollow10v.Checked = True
             optFollow10v.Select()
             ' Setting Checked does not raise Click, so Select and PerformClick run the button's
@@ -137,19 +137,19 @@ Partial Public Class fclsFormMain
         End If
 
         ' Inverted flag: "1" means torque is unchecked.
-        If BitSet(abData1(0)).ToString.Substring(2, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(2, 1) = "1" Then
             chkTorque.Checked = False
         Else
             chkTorque.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(3, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(3, 1) = "1" Then
             optHomeExt.Checked = True
         Else
             optHomeRet.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(6, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(6, 1) = "1" Then
             mnuDuplex.Checked = True
         Else
             mnuDuplex.Checked = False
@@ -157,7 +157,7 @@ Partial Public Class fclsFormMain
 
 
         ' 4-20 milliAmp or Dual
-        If BitSet(abData1(0)).ToString.Substring(7, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(7, 1) = "1" Then
             opt4maExt.Checked = True
         Else
             opt4maRet.Checked = True
@@ -196,51 +196,51 @@ Partial Public Class fclsFormMain
         ' outputs 3 and 4 the same way. Chars 0 and 4 are unused.
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(54, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(55, 1))
-        If BitSet(abData1(0)).ToString.Substring(7, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(7, 1) = "1" Then
             chkFltOutput13.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(6, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(6, 1) = "1" Then
             chkFltOutput12.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(5, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(5, 1) = "1" Then
             chkFltOutput11.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(3, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(3, 1) = "1" Then
             chkFltOutput23.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(2, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(2, 1) = "1" Then
             chkFltOutput22.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(1, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(1, 1) = "1" Then
             chkFltOutput21.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(7, 1) = "1" Then
+        If BitSet(abData(0)).Substring(7, 1) = "1" Then
             chkFltOutput33.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(6, 1) = "1" Then
+        If BitSet(abData(0)).Substring(6, 1) = "1" Then
             chkFltOutput32.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(5, 1) = "1" Then
+        If BitSet(abData(0)).Substring(5, 1) = "1" Then
             chkFltOutput31.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(3, 1) = "1" Then
+        If BitSet(abData(0)).Substring(3, 1) = "1" Then
             chkFltOutput43.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(2, 1) = "1" Then
+        If BitSet(abData(0)).Substring(2, 1) = "1" Then
             chkFltOutput42.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(1, 1) = "1" Then
+        If BitSet(abData(0)).Substring(1, 1) = "1" Then
             chkFltOutput41.Checked = True
         End If
 
@@ -251,51 +251,51 @@ Partial Public Class fclsFormMain
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(56, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(57, 1))
 
-        If BitSet(abData1(0)).ToString.Substring(7, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(7, 1) = "1" Then
             chkFltOutput53.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(6, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(6, 1) = "1" Then
             chkFltOutput52.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(5, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(5, 1) = "1" Then
             chkFltOutput51.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(3, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(3, 1) = "1" Then
             chkFltOutput63.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(2, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(2, 1) = "1" Then
             chkFltOutput62.Checked = True
         End If
 
-        If BitSet(abData1(0)).ToString.Substring(1, 1) = "1" Then
+        If BitSet(abData1(0)).Substring(1, 1) = "1" Then
             chkFltOutput61.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(7, 1) = "1" Then
+        If BitSet(abData(0)).Substring(7, 1) = "1" Then
             chkFltOutput73.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(6, 1) = "1" Then
+        If BitSet(abData(0)).Substring(6, 1) = "1" Then
             chkFltOutput72.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(5, 1) = "1" Then
+        If BitSet(abData(0)).Substring(5, 1) = "1" Then
             chkFltOutput71.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(3, 1) = "1" Then
+        If BitSet(abData(0)).Substring(3, 1) = "1" Then
             chkFltOutput83.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(2, 1) = "1" Then
+        If BitSet(abData(0)).Substring(2, 1) = "1" Then
             chkFltOutput82.Checked = True
         End If
 
-        If BitSet(abData(0)).ToString.Substring(1, 1) = "1" Then
+        If BitSet(abData(0)).Substring(1, 1) = "1" Then
             chkFltOutput81.Checked = True
         End If
 
@@ -465,7 +465,7 @@ Partial Public Class fclsFormMain
 
                 ' The write reply is 8 bytes (ID, function, address, count, CRC) plus any echo.
                 ' The 2-register RS232 case waits for 21 bytes.
-                srlPort.ReceivedBytesThreshold = CShort((8) + gbytEcho)
+                srlPort.ReceivedBytesThreshold = 8 + gbytEcho
 
                 srlPort.Write(strCompleteCommand)
                 Do Until srlPort.BytesToWrite = 0
@@ -546,7 +546,7 @@ Partial Public Class fclsFormMain
             CRC16(strRequest, strCRC)
             ' The reply is ID, function and byte count (3 bytes), then data, then 2 CRC bytes,
             ' plus any echo. Ten registers over RS232 make 20+5+8 = 33 bytes.
-            srlPort.ReceivedBytesThreshold = CShort(bytDataLength + 5 + gbytEcho)
+            srlPort.ReceivedBytesThreshold = bytDataLength + 5 + gbytEcho
 
 
             If srlPort.IsOpen = False Then
