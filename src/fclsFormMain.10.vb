@@ -72,9 +72,6 @@ Partial Public Class fclsFormMain
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(29, 1))
         hsbSpdHome.Value = abData(0) * 256 + abData1(0)
 
-        Dim strHour As String
-        strHour = Mid(strHexData2, 31, 2)
-
 
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(30, 1))
         abData1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(31, 1))
@@ -244,8 +241,6 @@ Partial Public Class fclsFormMain
             chkFltOutput41.Checked = True
         End If
 
-        Dim strMinute As String
-        strMinute = Mid(strHexData2, 57, 2)
         ' Same layout as characters 54-55: the low character covers outputs 5 and 6, the high one
         ' outputs 7 and 8.
         abData = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(56, 1))
@@ -508,7 +503,6 @@ Partial Public Class fclsFormMain
     Public Sub OmniRead(ByVal bytStartAddr As Byte, ByVal bytRegisters As Byte, ByRef strRxData As String)
 
         Dim bytDataLength As Byte
-        Dim bytType As Byte = 3
         Dim strRequest As String
         Dim abCommand() As Byte
         Dim dblDeadline As Double
@@ -524,9 +518,6 @@ Partial Public Class fclsFormMain
             End If
             lblMainStatus.Text = "<<Uploading. . ."
             lblMainStatus.Refresh()
-            If gblnFromMonitor = True Then
-                bytType = 4
-            End If
 
             If bytStartAddr = &H3E Then
                 abCommand0 = &H99
