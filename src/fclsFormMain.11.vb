@@ -19,11 +19,11 @@ Partial Public Class fclsFormMain
         Dim sngTemp As Single
         Dim intTemp As Integer
         Dim strComment As String = ""
-        Dim strCode As String = ""
+        Dim strStroke As String = ""
         Dim strVer As String = ""
-        Dim strFaultByte As String = ""
+        Dim strLead As String = ""
         Dim Getdata As String = ""
-        Dim FltByte As Byte
+        Dim bytFlags As Byte
         Dim FltByte_Hi As Byte
         Dim FltByte_Lo As Byte
         '-----------------------------------------------(constants defined)
@@ -46,8 +46,8 @@ Partial Public Class fclsFormMain
             ' The three header values that follow the 33 records are not numbered records. They
             ' are read in fixed order: version, stroke and lead.
             Input(1, strVer)
-            Input(1, strCode)
-            Input(1, strFaultByte)
+            Input(1, strStroke)
+            Input(1, strLead)
 
             ' Everything after the header is comment text. Input splits on commas, so a comment
             ' line containing commas comes back as several lines, each ending in CrLf.
@@ -59,8 +59,8 @@ Partial Public Class fclsFormMain
             FileClose(1)
 
             ' Stroke starts at offset 10 like the records, but lead starts at offset 11.
-            txtStroke.Text = strCode.Substring(10, 6)
-            txtLead.Text = strFaultByte.Substring(11, 5)
+            txtStroke.Text = strStroke.Substring(10, 6)
+            txtLead.Text = strLead.Substring(11, 5)
 
             lblVersion.Text = strVer.Substring(10, 1)
 
@@ -146,8 +146,8 @@ Partial Public Class fclsFormMain
 
             ' Record 16 is a hex byte, and each flag below is one character of the string that
             ' BitSet returns for it.
-            FltByte = Val("&H" & strFileSV2(16).Substring(10, 2))
-            strBitEval = BitSet(FltByte)
+            bytFlags = Val("&H" & strFileSV2(16).Substring(10, 2))
+            strBitEval = BitSet(bytFlags)
 
             If (strBitEval.Substring(6, 1)) = "1" Then
                 mnuDuplex.Checked = True
