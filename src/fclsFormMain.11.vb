@@ -277,7 +277,7 @@ Partial Public Class fclsFormMain
             FltByte_Lo = Val("&H" & strFileSV2(30).Substring(12, 2))
 
 
-            strBitEval = BitSet(FltByte_Lo).ToString
+            strBitEval = BitSet(FltByte_Lo)
             If strBitEval.Substring(7, 1) = "1" Then chkFltOutput13.Checked = True
             If strBitEval.Substring(6, 1) = "1" Then chkFltOutput12.Checked = True
             If strBitEval.Substring(5, 1) = "1" Then chkFltOutput11.Checked = True
@@ -286,7 +286,7 @@ Partial Public Class fclsFormMain
             If strBitEval.Substring(1, 1) = "1" Then chkFltOutput21.Checked = True
 
 
-            strBitEval = BitSet(FltByte_Hi).ToString
+            strBitEval = BitSet(FltByte_Hi)
             If strBitEval.Substring(7, 1) = "1" Then chkFltOutput33.Checked = True
             If strBitEval.Substring(6, 1) = "1" Then chkFltOutput32.Checked = True
             If strBitEval.Substring(5, 1) = "1" Then chkFltOutput31.Checked = True
@@ -300,7 +300,7 @@ Partial Public Class fclsFormMain
             FltByte_Lo = Val("&H" & strFileSV2(31).Substring(12, 2))
 
 
-            strBitEval = BitSet(FltByte_Lo).ToString
+            strBitEval = BitSet(FltByte_Lo)
             If strBitEval.Substring(7, 1) = "1" Then chkFltOutput53.Checked = True
             If strBitEval.Substring(6, 1) = "1" Then chkFltOutput52.Checked = True
             If strBitEval.Substring(5, 1) = "1" Then chkFltOutput51.Checked = True
@@ -309,7 +309,7 @@ Partial Public Class fclsFormMain
             If strBitEval.Substring(1, 1) = "1" Then chkFltOutput61.Checked = True
 
 
-            strBitEval = BitSet(FltByte_Hi).ToString
+            strBitEval = BitSet(FltByte_Hi)
             If strBitEval.Substring(7, 1) = "1" Then chkFltOutput73.Checked = True
             If strBitEval.Substring(6, 1) = "1" Then chkFltOutput72.Checked = True
             If strBitEval.Substring(5, 1) = "1" Then chkFltOutput71.Checked = True
