@@ -11,7 +11,6 @@ Partial Public Class fclsFormMain
     ''' the screen controls.
     ''' </summary>
     Sub OldFile()
-        Const CharEscape As String = vbCrLf
         Dim strFileSV2(33) As String
         Dim strTemp As String
         Dim strBitEval As String
@@ -26,15 +25,13 @@ Partial Public Class fclsFormMain
         Dim bytFlags As Byte
         Dim FltByte_Hi As Byte
         Dim FltByte_Lo As Byte
-        '-----------------------------------------------(constants defined)
-        Dim strOldFile As String
+        '-----------------------------------------------(variables defined)
 
         ' A short record, missing data or a value outside a scroll bar's range throws here and
         ' ends up in FileErrTrap. Controls set before the failure keep their new values.
         Try
             '------------------------------------------------------------ (open file from dialog box)
-            strOldFile = dlgOpenFile.FileName
-            FileOpen(1, strOldFile, OpenMode.Input, OpenAccess.Read)
+            FileOpen(1, dlgOpenFile.FileName, OpenMode.Input, OpenAccess.Read)
 
             ' Slot 0 of the array is never used. Every record keeps its value after a 10-character
             ' prefix, which is why every Substring below starts at 10 or later. Records 1, 23, 24
@@ -53,7 +50,7 @@ Partial Public Class fclsFormMain
             ' line containing commas comes back as several lines, each ending in CrLf.
             Do While Not EOF(1)
                 Input(1, Getdata)
-                strComment = strComment & Getdata & CharEscape
+                strComment = strComment & Getdata & vbCrLf
             Loop
 
             FileClose(1)
