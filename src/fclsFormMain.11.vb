@@ -358,7 +358,7 @@ Partial Public Class fclsFormMain
     End Sub
 #End Region
 
-#Region " ServerTerminal LOAD PCode (FOR DIALOG TERMINAL MODULES) "
+#Region " PARAMETER CODE TABLE "
     '   PRE      : None
     '   POST     : Propagates global string variable "gstrPar with PCode abbreviations
     '           : Gets the byte Length Array "gbytParLen" for use in data Field routine
