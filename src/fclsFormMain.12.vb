@@ -36,19 +36,19 @@ Partial Public Class fclsFormMain
         ReDim bytCheck2(0)
         ReDim bytMask(0)
 
-        Dim strXtemp As String
-        Dim strPtemp As String
+        Dim strStroke As String
+        Dim strLead As String
         'strip out stroke and lead screw from unit info
 
-        strXtemp = gstrPar(15).Substring(2, 5)
+        strStroke = gstrPar(15).Substring(2, 5)
         ' Stroke takes five payload digits and lead four. A point is inserted after the first two
         ' and the first one, so "12345" shows as 12.345 and "0500" as 0.500.
-        strPtemp = gstrPar(16).Substring(2, 4)
+        strLead = gstrPar(16).Substring(2, 4)
 
         'put into stroke and pitch text fields
 
-        txtStroke.Text = strXtemp.Substring(0, 2) & "." & strXtemp.Substring(2, 3)
-        txtLead.Text = strPtemp.Substring(0, 1) & "." & strPtemp.Substring(1, 3)
+        txtStroke.Text = strStroke.Substring(0, 2) & "." & strStroke.Substring(2, 3)
+        txtLead.Text = strLead.Substring(0, 1) & "." & strLead.Substring(1, 3)
 
         ScaleFactor()
 
@@ -400,7 +400,7 @@ Partial Public Class fclsFormMain
     ''' </summary>
     Private Sub btnRead_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRead.Click
         Dim blnStatus As Boolean
-        Dim bytID() As Byte
+        Dim bytParArray() As Byte
         Dim bytTxd() As Byte
         Dim intCount As Integer
         Dim strRxdData As String = ""
@@ -412,7 +412,7 @@ Partial Public Class fclsFormMain
 
 
         blnStatus = True
-        ReDim bytID(1)
+        ReDim bytParArray(1)
         ReDim bytTxd(8)
         intCount = 0
 
@@ -535,16 +535,16 @@ Partial Public Class fclsFormMain
                         End With
 
                         'string into byte array for base unit
-                        ReDim bytID(gstrPar(intPar).Length - 1)
-                        bytID = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(intPar))
+                        ReDim bytParArray(gstrPar(intPar).Length - 1)
+                        bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(intPar))
                         bytTxd(0) = CByte(intUnitID And 255)
-                        ' After this loop intCount equals bytID.Length, so the carriage return
+                        ' After this loop intCount equals bytParArray.Length, so the carriage return
                         ' lands right after the last command byte and intCount + 2 is the whole
                         ' frame length. A two-byte command gives the ID at 0, the command at 1 and
                         ' 2 and the CR at 3, four bytes in all. bytTxd holds nine bytes, so a
                         ' command longer than seven bytes runs past its end.
-                        For intCount = 0 To bytID.Length - 1
-                            bytTxd(intCount + 1) = bytID(intCount)
+                        For intCount = 0 To bytParArray.Length - 1
+                            bytTxd(intCount + 1) = bytParArray(intCount)
                         Next
 
                         'carriage return terminates the message
