@@ -27,14 +27,11 @@ Partial Public Class fclsFormMain
 
         Dim bytCheck1() As Byte
         Dim bytCheck2() As Byte
-        Dim bytMask() As Byte
         Dim intTemp As Integer
-        Dim strXtalk As String
         'used to store upload characters
 
         ReDim bytCheck1(0)
         ReDim bytCheck2(0)
-        ReDim bytMask(0)
 
         Dim strStroke As String
         Dim strLead As String
@@ -146,8 +143,7 @@ Partial Public Class fclsFormMain
         Else  'using limit switches
             ' When position 1 is "0", positions 5 and 6 select the homing mode as a two-bit code,
             ' e.g. "01" selects stall.
-            strXtalk = BitSet(bytCheck1(0)).Substring(5 - 1, 2)
-            Select Case strXtalk
+            Select Case BitSet(bytCheck1(0)).Substring(5 - 1, 2)
                 Case "00"
                     optHomeLimit.Checked = True
                 Case "01"
