@@ -400,8 +400,6 @@ Partial Public Class fclsFormMain
         Dim bytTxd() As Byte
         Dim intCount As Integer
         Dim strRxdData As String = ""
-        Dim bytCount As Byte
-        Dim bytAddress As Byte
         Dim intUnitID As Integer
         Dim intPar As Integer
         Dim strCommand As String
@@ -474,11 +472,9 @@ Partial Public Class fclsFormMain
             Select Case gstrVersion
 
                 Case Is = "S"
-                    bytAddress = 0
-                    bytCount = 37
                     gblnVersionS = True
                     'call the omni read function, append results to the stored string
-                    OmniRead(bytAddress, bytCount, strRxdData)
+                    OmniRead(0, 37, strRxdData)
                     If strRxdData = "" Then
                         'message already flagged in read function
                         Exit Sub
@@ -623,8 +619,6 @@ Partial Public Class fclsFormMain
         Dim strRxdVer As String = ""
         Dim bytTxd(3) As Byte
         Dim bytCheck() As Byte
-        Dim bytAddress As Byte
-        Dim bytCount As Byte
 
 
         blnStatus = True
@@ -685,11 +679,9 @@ Partial Public Class fclsFormMain
                 Case Is = "S"
                     ' The S reply has the ID code in character 1 and the version pair in
                     ' characters 2 and 3, so it needs at least four characters.
-                    bytAddress = CByte(&H3E)
-                    bytCount = 2
                     gblnVersionS = True
                     'call the omni read function, append results to the stored string
-                    OmniRead(bytAddress, bytCount, strTemp)
+                    OmniRead(&H3E, 2, strTemp)
                     If strTemp = "" Then
                         'message already flagged in read function
                         GoTo CloseAndExit
