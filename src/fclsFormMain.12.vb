@@ -348,12 +348,12 @@ Partial Public Class fclsFormMain
         ' Unsigned 16-bit value from payload characters 2 and 3: &H03 and &HE8 give 1000.
         hsbPositionEmg.Value = bytCheck1(0) * 256 + bytCheck2(0)  ' OK
 
-        'CutoffHi
+        'lower travel cutoff
         bytCheck1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(26).Substring(2, 1))
         bytCheck2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(26).Substring(3, 1))
         hsbCutoffLT.Value = bytCheck1(0) * 256 + bytCheck2(0)
 
-        'CutoffLo
+        'upper travel cutoff
         bytCheck1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(27).Substring(2, 1))
         bytCheck2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(27).Substring(3, 1))
         hsbCutoffUT.Value = bytCheck1(0) * 256 + bytCheck2(0)
@@ -411,7 +411,7 @@ Partial Public Class fclsFormMain
         intCount = 0
 
         Try
-            'if prompt not selected, TxUnitID already contains the number displayed
+            'if prompt not selected, txtIDNumber already contains the number displayed
             'on the main form.  Otherwise operator is asked if the number should be used.
             If mnuIDPrompt.Checked = True Then
                 ' Answering No exits before the port or cursor is touched.
@@ -419,7 +419,6 @@ Partial Public Class fclsFormMain
                 Me.Refresh()
             End If
 
-            'might leave these set as a speed loader - Jan 04 2007
             gblnFileSave = False
             gblnReceived = False
             gstrRxd = ""
@@ -796,9 +795,6 @@ CloseAndExit:
             ' The first version character labels the version and the second picks R or S; any
             ' other character leaves both options as they were.
             lblMainStatus.Text = " Upload complete."
-            'set version number to 2000 until upgraded
-
-            'for debugging  - does not properly classify SV2000
             lblVersion.Text = strRxdVer.Substring(0, 1)
 
             'pick up second version component
