@@ -23,7 +23,7 @@ Partial Public Class fclsFormMain
         Dim bytValueL(0) As Byte
         Dim strRcvd As String = ""
         Dim bytTxArray(5) As Byte
-        Dim intPDResID As Integer = 0
+        Dim intUnitID As Integer = 0
         Dim bytD As Byte
         Dim bytFunc As Byte
         Dim strMessage As String
@@ -86,8 +86,8 @@ Partial Public Class fclsFormMain
                     ' The ID box is read as hex, offset by 144, then masked to one byte. For
                     ' example, ID 1A gives 26 + 144 = 170. Val returns 0 for text that is not hex,
                     ' so an empty box addresses 144.
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(83))
                     bytTxArray(2) = Convert.ToByte(Chr(72))
                     bytTxArray(3) = 13
@@ -146,7 +146,7 @@ Partial Public Class fclsFormMain
         Dim bytValueL(0) As Byte
         Dim strRcvd As String = ""
         Dim bytTxArray(5) As Byte
-        Dim intPDResID As Integer = 0
+        Dim intUnitID As Integer = 0
         Dim bytD As Byte
         Dim bytFunc As Byte
         Dim strMessage As String
@@ -198,8 +198,8 @@ Partial Public Class fclsFormMain
                     gblnVersionS = True
                     OmniRead(bytFunc, bytD, strRcvd)
                 Case "R"
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(83))
                     bytTxArray(2) = Convert.ToByte(Chr(76))
                     bytTxArray(3) = 13
@@ -250,7 +250,7 @@ Partial Public Class fclsFormMain
         Dim strRcvd As String = ""
         Dim bytD As Byte
         Dim bytFunc As Byte
-        Dim intPDResID As Integer
+        Dim intUnitID As Integer
         Dim strMessage As String
 
         Try
@@ -321,8 +321,8 @@ Partial Public Class fclsFormMain
                     gblnNeeded = False
 
                 Case "R"
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(82))
                     bytTxArray(2) = Convert.ToByte(Chr(72))
                     bytTxArray(3) = 13
@@ -353,7 +353,7 @@ Partial Public Class fclsFormMain
                         .ReceivedBytesThreshold = 5 + gbytEcho
                     End With
 
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(83))
                     bytTxArray(2) = Convert.ToByte(Chr(72))
                     bytTxArray(3) = 13
@@ -402,7 +402,7 @@ Partial Public Class fclsFormMain
         Dim strRcvd As String = ""
         Dim bytD As Byte
         Dim bytFunc As Byte
-        Dim intPDResID As Integer
+        Dim intUnitID As Integer
         Dim strMessage As String
 
         Try
@@ -468,8 +468,8 @@ Partial Public Class fclsFormMain
                     gblnNeeded = False
 
                 Case "R"
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(82))
                     bytTxArray(2) = Convert.ToByte(Chr(76))
                     bytTxArray(3) = 13
@@ -497,7 +497,7 @@ Partial Public Class fclsFormMain
                         .ReceivedBytesThreshold = 5 + gbytEcho
                     End With
 
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(83))
                     bytTxArray(2) = Convert.ToByte(Chr(76))
                     bytTxArray(3) = 13
@@ -537,9 +537,9 @@ Partial Public Class fclsFormMain
 
         Dim booValid As Boolean = True
         Dim bytTxArray(6) As Byte
-        Dim bytValH As Integer
+        Dim intValue As Integer
         Dim strRcvd As String = ""
-        Dim intPDResID As Integer = 0
+        Dim intUnitID As Integer = 0
         Dim bytValueH() As Byte
         Dim bytValueL() As Byte
         Dim bytD As Byte
@@ -596,13 +596,13 @@ Partial Public Class fclsFormMain
                     ' S returns the value as two binary bytes from offset 0, high byte first.
                     bytValueH = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strRcvd.Substring(0, 1))
                     bytValueL = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strRcvd.Substring(1, 1))
-                    bytValH = bytValueH(0) * 256 + bytValueL(0)
-                    hsbPositionSer.Value = If(optFollow420.Checked And bytValH = 0, 818, bytValH) ' 818 is sent as 0
+                    intValue = bytValueH(0) * 256 + bytValueL(0)
+                    hsbPositionSer.Value = If(optFollow420.Checked And intValue = 0, 818, intValue) ' 818 is sent as 0
                     lblPositionSer.BackColor = Color.White
 
                 Case "R"
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
-                    bytTxArray(0) = CByte(intPDResID And 255)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    bytTxArray(0) = CByte(intUnitID And 255)
                     bytTxArray(1) = Convert.ToByte(Chr(83))
                     bytTxArray(2) = Convert.ToByte(Chr(83))
                     bytTxArray(3) = 13
@@ -650,14 +650,14 @@ Partial Public Class fclsFormMain
         Dim strRcvd As String = ""
         Dim bytTxArray(8) As Byte
         Dim bytParArray(1) As Byte
-        Dim intPDResID As Integer = 0
+        Dim intUnitID As Integer = 0
         Dim bytValueH() As Byte
         Dim bytValueL() As Byte
         Dim dblPause As Double
         Dim bytI As Integer
         Dim intX As Integer
-        Dim strParNumber As String
-        Dim strSupply As String
+        Dim strParCode As String
+        Dim strFourthChar As String
         Dim bytD As Byte
         Dim bytFunc As Byte
         Dim strMessage As String
@@ -721,7 +721,7 @@ Partial Public Class fclsFormMain
 
                     ReDim bytValueH(0)
                     ReDim bytValueL(0)
-                    intPDResID = CInt(Val("&H" & txtIDNumber.Text) + 144)
+                    intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     PCodeLoad()
 
                     OldDataDL()
@@ -749,7 +749,7 @@ Partial Public Class fclsFormMain
                         ' raises an IndexOutOfRangeException.
                         ReDim bytParArray(gstrPar(bytI).Length - 1)
                         bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(bytI))
-                        bytTxArray(0) = CByte(intPDResID And 255)
+                        bytTxArray(0) = CByte(intUnitID And 255)
                         For intX = 0 To bytParArray.Length - 1
                             bytTxArray(intX + 1) = bytParArray(intX)
                         Next
@@ -776,14 +776,14 @@ Partial Public Class fclsFormMain
                     ' The third byte loses 128, so a stored 133 becomes 5. That byte must be at
                     ' least 128, or CByte raises an OverflowException.
                     For bytI = 21 To 31
-                        strParNumber = gstrPar(bytI).Substring(0, 2)
+                        strParCode = gstrPar(bytI).Substring(0, 2)
                         bytValueH = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(bytI).Substring(2, 1))
                         bytValueH(0) = CByte(bytValueH(0) - 128)
-                        strSupply = ""
+                        strFourthChar = ""
                         Select Case bytI
                             Case 21
                                 bytTxArray(0) = bytValueH(0)
-                                gstrPar(bytI) = strParNumber & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 1))
+                                gstrPar(bytI) = strParCode & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 1))
                             ' For entries 22 to 24, both value bytes are then raised by 48, so the
                             ' read-back is two characters. A third byte of 133 and a fourth byte
                             ' of 2 become 53 and 50.
@@ -793,13 +793,13 @@ Partial Public Class fclsFormMain
                                 bytValueH(0) = CByte(bytValueH(0) + 48)
                                 bytTxArray(0) = bytValueH(0)
                                 bytTxArray(1) = bytValueL(0)
-                                gstrPar(bytI) = strParNumber & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
+                                gstrPar(bytI) = strParCode & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
                             ' Entries 25 to 31 keep their fourth character unchanged after the
                             ' shifted byte.
                             Case 25, 26, 27, 28, 29, 30, 31
-                                strSupply = gstrPar(bytI).Substring(3, 1)
+                                strFourthChar = gstrPar(bytI).Substring(3, 1)
                                 bytTxArray(0) = bytValueH(0)
-                                gstrPar(bytI) = strParNumber & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 1)) & strSupply
+                                gstrPar(bytI) = strParCode & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 1)) & strFourthChar
                         End Select
                     Next
 
@@ -816,9 +816,9 @@ Partial Public Class fclsFormMain
                             ' for this parameter plus any echo bytes.
                             .ReceivedBytesThreshold = gbytParLen(bytI) + gbytEcho
                         End With
-                        strParNumber = gstrPar(bytI).Substring(0, 2)
-                        bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strParNumber)
-                        bytTxArray(0) = CByte(intPDResID And 255)
+                        strParCode = gstrPar(bytI).Substring(0, 2)
+                        bytParArray = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strParCode)
+                        bytTxArray(0) = CByte(intUnitID And 255)
                         bytTxArray(1) = bytParArray(0)
                         bytTxArray(2) = bytParArray(1)
                         bytTxArray(3) = 13
