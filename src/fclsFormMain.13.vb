@@ -88,8 +88,8 @@ Partial Public Class fclsFormMain
                     ' so an empty box addresses 144.
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(83))
-                    bytTxArray(2) = Convert.ToByte(Chr(72))
+                    bytTxArray(1) = Asc("S")
+                    bytTxArray(2) = Asc("H")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
                     gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
@@ -200,8 +200,8 @@ Partial Public Class fclsFormMain
                 Case "R"
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(83))
-                    bytTxArray(2) = Convert.ToByte(Chr(76))
+                    bytTxArray(1) = Asc("S")
+                    bytTxArray(2) = Asc("L")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
                     gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
@@ -304,8 +304,8 @@ Partial Public Class fclsFormMain
                     ' For S, the two command bytes go out with function 128. The stored value is
                     ' read back only if that send passed its CRC check, and only after a 0.2 s
                     ' pause.
-                    bytTxArray(0) = Convert.ToByte(Chr(82))
-                    bytTxArray(1) = Convert.ToByte(Chr(69))
+                    bytTxArray(0) = Asc("R")
+                    bytTxArray(1) = Asc("E")
                     strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
                     OmniSend(bytFunc, bytD, strRcvd)
 
@@ -323,8 +323,8 @@ Partial Public Class fclsFormMain
                 Case "R"
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(82))
-                    bytTxArray(2) = Convert.ToByte(Chr(72))
+                    bytTxArray(1) = Asc("R")
+                    bytTxArray(2) = Asc("H")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
 
@@ -354,8 +354,8 @@ Partial Public Class fclsFormMain
                     End With
 
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(83))
-                    bytTxArray(2) = Convert.ToByte(Chr(72))
+                    bytTxArray(1) = Asc("S")
+                    bytTxArray(2) = Asc("H")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
                     UniRead(gblnReceived, strRcvd, strMessage)
@@ -453,8 +453,8 @@ Partial Public Class fclsFormMain
                     bytD = 1
                     gblnVersionS = True
 
-                    bytTxArray(0) = Convert.ToByte(Chr(82))
-                    bytTxArray(1) = Convert.ToByte(Chr(82))
+                    bytTxArray(0) = Asc("R")
+                    bytTxArray(1) = Asc("R")
                     strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
                     OmniSend(bytFunc, bytD, strRcvd)
 
@@ -470,8 +470,8 @@ Partial Public Class fclsFormMain
                 Case "R"
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(82))
-                    bytTxArray(2) = Convert.ToByte(Chr(76))
+                    bytTxArray(1) = Asc("R")
+                    bytTxArray(2) = Asc("L")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
 
@@ -498,8 +498,8 @@ Partial Public Class fclsFormMain
                     End With
 
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(83))
-                    bytTxArray(2) = Convert.ToByte(Chr(76))
+                    bytTxArray(1) = Asc("S")
+                    bytTxArray(2) = Asc("L")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
                     UniRead(gblnReceived, strRcvd, strMessage)
@@ -603,8 +603,8 @@ Partial Public Class fclsFormMain
                 Case "R"
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
-                    bytTxArray(1) = Convert.ToByte(Chr(83))
-                    bytTxArray(2) = Convert.ToByte(Chr(83))
+                    bytTxArray(1) = Asc("S")
+                    bytTxArray(2) = Asc("S")
                     bytTxArray(3) = 13
                     strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 4))
                     gblnVersionS = False ' an R reply is not CRC-checked (DataReceived)
