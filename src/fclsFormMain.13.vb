@@ -12,7 +12,7 @@ Partial Public Class fclsFormMain
 #Region "Commands"
 
     ''' <summary>
-    ''' Reads the stored extend position into hsbPositionExt. S uses function 36; R sends a
+    ''' Reads the stored extend position into hsbPositionExt. S uses register 36; R sends a
     ''' four-byte frame and takes the value from offset 2.
     ''' </summary>
     Private Sub btnReadPosExt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReadPosExt.Click
@@ -24,8 +24,6 @@ Partial Public Class fclsFormMain
         Dim strRcvd As String = ""
         Dim bytTxArray(5) As Byte
         Dim intUnitID As Integer = 0
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim strMessage As String
 
         Try
@@ -78,10 +76,8 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytFunc = 36
-                    bytD = 1
                     gblnVersionS = True
-                    OmniRead(bytFunc, bytD, strRcvd)
+                    OmniRead(36, 1, strRcvd)
                 Case "R"
                     ' The ID box is read as hex, offset by 144, then masked to one byte. For
                     ' example, ID 1A gives 26 + 144 = 170. Val returns 0 for text that is not hex,
@@ -135,7 +131,7 @@ Partial Public Class fclsFormMain
     End Sub
 
     ''' <summary>
-    ''' Retract counterpart of btnReadPosExt_Click: S uses function 35, and R changes the third
+    ''' Retract counterpart of btnReadPosExt_Click: S uses register 35, and R changes the third
     ''' frame byte.
     ''' </summary>
     Private Sub btnReadPosRet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReadPosRet.Click
@@ -147,8 +143,6 @@ Partial Public Class fclsFormMain
         Dim strRcvd As String = ""
         Dim bytTxArray(5) As Byte
         Dim intUnitID As Integer = 0
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim strMessage As String
 
         Try
@@ -193,10 +187,8 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytFunc = 35
-                    bytD = 1
                     gblnVersionS = True
-                    OmniRead(bytFunc, bytD, strRcvd)
+                    OmniRead(35, 1, strRcvd)
                 Case "R"
                     intUnitID = CInt(Val("&H" & txtIDNumber.Text) + 144)
                     bytTxArray(0) = CByte(intUnitID And 255)
@@ -248,8 +240,6 @@ Partial Public Class fclsFormMain
         Dim bytTxArray() As Byte
         Dim dblPause As Double
         Dim strRcvd As String = ""
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim intUnitID As Integer
         Dim strMessage As String
 
@@ -297,17 +287,15 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytFunc = 128
-                    bytD = 1
                     gblnVersionS = True
 
-                    ' For S, the two command bytes go out with function 128. The stored value is
+                    ' For S, the two command bytes go out with register 128. The stored value is
                     ' read back only if that send passed its CRC check, and only after a 0.2 s
                     ' pause.
                     bytTxArray(0) = Asc("R")
                     bytTxArray(1) = Asc("E")
                     strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
-                    OmniSend(bytFunc, bytD, strRcvd)
+                    OmniSend(128, 1, strRcvd)
 
                     If gblnOkCRC = False Then Exit Sub
                     strRcvd = ""
@@ -316,8 +304,7 @@ Partial Public Class fclsFormMain
                     dblPause = DateAndTime.Timer + 0.2
                     Do Until TimeUp(dblPause)
                     Loop
-                    bytFunc = 36
-                    OmniRead(bytFunc, bytD, strRcvd)
+                    OmniRead(36, 1, strRcvd)
                     gblnNeeded = False
 
                 Case "R"
@@ -389,7 +376,7 @@ Partial Public Class fclsFormMain
     End Sub
 
     ''' <summary>
-    ''' Retract counterpart of btnReadLVDTExt_Click, with function 35 and different command bytes.
+    ''' Retract counterpart of btnReadLVDTExt_Click, with register 35 and different command bytes.
     ''' </summary>
     Private Sub btnReadLVDTRet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReadLVDTRet.Click
 
@@ -400,8 +387,6 @@ Partial Public Class fclsFormMain
         Dim bytTxArray() As Byte
         Dim dblPause As Double
         Dim strRcvd As String = ""
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim intUnitID As Integer
         Dim strMessage As String
 
@@ -449,22 +434,19 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytFunc = 128
-                    bytD = 1
                     gblnVersionS = True
 
                     bytTxArray(0) = Asc("R")
                     bytTxArray(1) = Asc("R")
                     strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
-                    OmniSend(bytFunc, bytD, strRcvd)
+                    OmniSend(128, 1, strRcvd)
 
                     If gblnOkCRC = False Then Exit Sub
                     strRcvd = ""
                     dblPause = DateAndTime.Timer + 0.2
                     Do Until TimeUp(dblPause)
                     Loop
-                    bytFunc = 35
-                    OmniRead(bytFunc, bytD, strRcvd)
+                    OmniRead(35, 1, strRcvd)
                     gblnNeeded = False
 
                 Case "R"
@@ -542,8 +524,6 @@ Partial Public Class fclsFormMain
         Dim intUnitID As Integer = 0
         Dim bytValueH() As Byte
         Dim bytValueL() As Byte
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim strMessage As String
 
         Try
@@ -583,13 +563,11 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytFunc = 20
-                    bytD = 1
                     ReDim bytValueH(0)
                     ReDim bytValueL(0)
                     gblnVersionS = True
 
-                    OmniRead(bytFunc, bytD, strRcvd)
+                    OmniRead(20, 1, strRcvd)
                     ' An empty reply ends the click with no message and leaves the slider
                     ' unchanged. Length, as Option Compare Text takes the bytes 00 00 for "".
                     If strRcvd.Length = 0 Then Exit Sub
@@ -658,8 +636,6 @@ Partial Public Class fclsFormMain
         Dim intX As Integer
         Dim strParCode As String
         Dim strFourthChar As String
-        Dim bytD As Byte
-        Dim bytFunc As Byte
         Dim strMessage As String
 
         Try
@@ -710,11 +686,9 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytD = 0
-                    bytFunc = 35
                     gblnVersionS = True
                     DataDownload(strRcvd)
-                    OmniSend(bytD, bytFunc, strRcvd)
+                    OmniSend(0, 35, strRcvd)
                     ResetColor()
 
                 Case "R"
