@@ -294,11 +294,10 @@ Partial Public Class fclsFormMain
                     ' pause.
                     bytTxArray(0) = Asc("R")
                     bytTxArray(1) = Asc("E")
-                    strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
-                    OmniSend(128, 1, strRcvd)
+                    strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
+                    OmniSend(128, 1, strMessage)
 
                     If gblnOkCRC = False Then Exit Sub
-                    strRcvd = ""
                     ' Timer counts seconds since midnight. This loop spins for 0.2 s on the UI
                     ' thread.
                     dblPause = DateAndTime.Timer + 0.2
@@ -438,11 +437,10 @@ Partial Public Class fclsFormMain
 
                     bytTxArray(0) = Asc("R")
                     bytTxArray(1) = Asc("R")
-                    strRcvd = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
-                    OmniSend(128, 1, strRcvd)
+                    strMessage = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytTxArray, 0, 2))
+                    OmniSend(128, 1, strMessage)
 
                     If gblnOkCRC = False Then Exit Sub
-                    strRcvd = ""
                     dblPause = DateAndTime.Timer + 0.2
                     Do Until TimeUp(dblPause)
                     Loop
