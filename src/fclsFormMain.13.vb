@@ -5,10 +5,6 @@ Option Explicit On
 Partial Public Class fclsFormMain
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations"
-
-#End Region
-
 #Region "Commands"
 
     ''' <summary>
