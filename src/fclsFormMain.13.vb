@@ -285,7 +285,7 @@ Partial Public Class fclsFormMain
                 Case "S"
                     gblnVersionS = True
 
-                    ' For S, the two command bytes go out with register 128. The stored value is
+                    ' For S, the two command bytes are written to register 128. The stored value is
                     ' read back only if that send passed its CRC check, and only after a 0.2 s
                     ' pause.
                     bytTxArray(0) = Asc("R")
