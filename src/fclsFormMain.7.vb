@@ -3,8 +3,6 @@ Option Compare Text
 Partial Public Class fclsFormMain
     Inherits System.Windows.Forms.Form
 
-    Private d As Integer
-
     ''' <summary>
     ''' Fills gstrPar(1) to gstrPar(32) with a two-letter code followed by decimal text or by bytes
     ''' converted through gstrEncoding.
