@@ -173,10 +173,10 @@ Partial Public Class fclsFormMain
     ''' resets the CRC count.
     ''' </summary>
     Public Sub WaitOKCRC()
-        Static intWait As Integer
-        Static intCounter As Integer
+        Static intCrcFailures As Integer
+        Static intTimeouts As Integer
         If gblnWaiting = True Then
-            If intCounter = 5 Then
+            If intTimeouts = 5 Then
                 MessageBox.Show("Unit has stopped reponding.", "Communication Status", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.lblMainStatus.Text = "<<Communication failure."
                 If srlPort.IsOpen Then
@@ -184,37 +184,37 @@ Partial Public Class fclsFormMain
                 End If
                 ' gblnWaiting stays True after the failure message, so counting starts again on
                 ' the next call.
-                intCounter = 0
-                intWait = 0
+                intTimeouts = 0
+                intCrcFailures = 0
             Else
-                intCounter = intCounter + 1
+                intTimeouts = intTimeouts + 1
                 With Me.lblMainStatus
                     .Text = "<<Timeout. . ."
                     .Refresh()
                 End With
-                intWait = 0
+                intCrcFailures = 0
             End If
         Else
             gblnWaiting = True
-            intCounter = 0
+            intTimeouts = 0
             If gblnOkCRC = False Then
-                If intWait = 5 Then
+                If intCrcFailures = 5 Then
                     MessageBox.Show("CRC checksum failure.", "Communication Status", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.lblMainStatus.Text = "<<Communication failure."
                     If srlPort.IsOpen Then
                         srlPort.Close()
                     End If
-                    intWait = 0
-                    intCounter = 0
+                    intCrcFailures = 0
+                    intTimeouts = 0
                 Else
-                    intWait = intWait + 1
+                    intCrcFailures = intCrcFailures + 1
                     With Me.lblMainStatus
                         .Text = "<<CRC checksum failure. . ."
                         .Refresh()
                     End With
                 End If
             Else
-                intWait = 0
+                intCrcFailures = 0
             End If
         End If
     End Sub
@@ -602,7 +602,7 @@ Partial Public Class fclsFormMain
         Dim bytCount1 As Byte
         Dim bytCount2 As Byte
         Dim bytCharIndex As Byte
-        Dim strJjj As String
+        Dim strChar As String
         ' CByte limits the input to 255 characters; longer strings throw OverflowException.
         bytmax = CByte(strHexData2.Length)
         For bytCount1 = 1 To 2
@@ -611,9 +611,9 @@ Partial Public Class fclsFormMain
         bytPoly(1) = &HA0
         bytPoly(2) = 1
         For bytCharIndex = 0 To bytmax - 1
-            strJjj = strHexData2.Substring(bytCharIndex, 1)
+            strChar = strHexData2.Substring(bytCharIndex, 1)
             ' Only the first byte of each character's encoding enters the CRC.
-            bytNewByte = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strJjj)
+            bytNewByte = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strChar)
             bytReg1(2) = bytNewByte(0) Xor bytReg1(2)
             For bytCount1 = 1 To 8
                 ' This shifts the 16-bit register right. The carry out of the high byte goes into
