@@ -363,8 +363,8 @@ Partial Public Class fclsFormMain
         Dim sngLead As Single
         Dim longAmt As Long
         Dim strTemp As String
-        Dim strHome As String
-        Dim strHome2 As String
+        Dim strHigh As String
+        Dim strLow As String
         '////////////////////////////////////////////////////
         'SET LOOP PARAMETERS MUST BE FIRST
         'Proportional gain
@@ -386,10 +386,10 @@ Partial Public Class fclsFormMain
         ' high byte first. Example: -5 gives FF FB.
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(8, "0"c)
-        strHome = strTemp.Substring(4, 2)
-        strHome2 = strTemp.Substring(6, 2)
-        bytData2 = Val("&H" & strHome)
-        bytData1 = Val("&H" & strHome2)
+        strHigh = strTemp.Substring(4, 2)
+        strLow = strTemp.Substring(6, 2)
+        bytData2 = Val("&H" & strHigh)
+        bytData1 = Val("&H" & strLow)
         bytData(0) = bytData2
         bytData(1) = bytData1
         strDataset = strDataset & System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
@@ -406,10 +406,10 @@ Partial Public Class fclsFormMain
             intStrokeRes = Int(51.2 / sngAccel)
             strTemp = Hex(intStrokeRes)
             strTemp = strTemp.PadLeft(4, "0"c)
-            strHome = strTemp.Substring(0, 2)
-            strHome2 = strTemp.Substring(2, 2)
-            bytData4 = Val("&H" & strHome)
-            bytData3 = Val("&H" & strHome2)
+            strHigh = strTemp.Substring(0, 2)
+            strLow = strTemp.Substring(2, 2)
+            bytData4 = Val("&H" & strHigh)
+            bytData3 = Val("&H" & strLow)
 
             ' Int drops the rest of the thousandths and the result is multiplied by 65. With 30 on
             ' the bar, 51.2 / 5 = 10.24, so the whole part is 10 (00 0A) and the fraction gives
@@ -417,10 +417,10 @@ Partial Public Class fclsFormMain
             longAmt = CLng(Int((51.2 / sngAccel - intStrokeRes) * 1000) * 65)
             strTemp = Hex(longAmt)
             strTemp = strTemp.PadLeft(4, "0"c)
-            strHome = strTemp.Substring(0, 2)
-            strHome2 = strTemp.Substring(2, 2)
-            bytData2 = Val("&H" & strHome)
-            bytData1 = Val("&H" & strHome2)
+            strHigh = strTemp.Substring(0, 2)
+            strLow = strTemp.Substring(2, 2)
+            bytData2 = Val("&H" & strHigh)
+            bytData1 = Val("&H" & strLow)
 
             bytData(0) = bytData4
             bytData(1) = bytData3
@@ -442,29 +442,29 @@ Partial Public Class fclsFormMain
         ' Same low-16-bit split as the offset.
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(8, "0"c)
-        strHome = strTemp.Substring(4, 2)
-        strHome2 = strTemp.Substring(6, 2)
-        bytData2 = Val("&H" & strHome)
-        bytData1 = Val("&H" & strHome2)
+        strHigh = strTemp.Substring(4, 2)
+        strLow = strTemp.Substring(6, 2)
+        bytData2 = Val("&H" & strHigh)
+        bytData1 = Val("&H" & strLow)
         bytData(0) = bytData2
         bytData(1) = bytData1
         strDataset = strDataset & System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
 
         '///////////////////////////////////////////////////
         'Program resolution in counts per revolution
-        FormatNumber(txtStroke.Text, strHome)
-        sngStroke = Val(strHome)
-        FormatNumber(txtLead.Text, strHome)
-        sngLead = Val(strHome)
+        FormatNumber(txtStroke.Text, strTemp)
+        sngStroke = Val(strTemp)
+        FormatNumber(txtLead.Text, strTemp)
+        sngLead = Val(strTemp)
         intLoop = CInt(Fix(10000 / (sngStroke / sngLead)))
         strDataset = strDataset & CharData(intLoop)
         ' The resolution goes out a second time as two bytes, each holding two decimal digits
         ' rather than hex: 500 gives "0500", bytes 5 and 0.
         strTemp = Format(intLoop, "0000")
-        strHome = strTemp.Substring(0, 2)
-        strHome2 = strTemp.Substring(2, 2)
-        bytData2 = Val(strHome)
-        bytData1 = Val(strHome2)
+        strHigh = strTemp.Substring(0, 2)
+        strLow = strTemp.Substring(2, 2)
+        bytData2 = Val(strHigh)
+        bytData1 = Val(strLow)
         bytData(0) = bytData2
         bytData(1) = bytData1
         strDataset = strDataset & System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
