@@ -77,7 +77,7 @@ Partial Public Class fclsFormMain
         End Select
 
         Dim signchar As String
-        intLoop = CInt(hsbOffset.Value) 'OFFSET
+        intLoop = hsbOffset.Value 'OFFSET
         ' The sign is always sent and the magnitude is padded to two digits: -5 gives "OF-05", 0
         ' gives "OF+00".
         If intLoop >= 0 Then signchar = "+" Else signchar = "-"
@@ -85,7 +85,7 @@ Partial Public Class fclsFormMain
         strTemp = strTemp.PadLeft(2, "0"c)
         gstrPar(8) = "OF" & signchar & strTemp 'OFFSET
 
-        intLoop = CInt(hsbDeadband.Value) '10 to 80 range
+        intLoop = hsbDeadband.Value '10 to 80 range
         gstrPar(9) = "DB" & Format(intLoop, "00") 'DEADBAND
 
         intLoop = CInt(hsbSpdMoveLOR.Value * 0.048363) '2% to 100% duty cycle
@@ -196,7 +196,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(19) = "O2" & strTemp 'universal input/output only on 8 amp unit
 
-        intLoop = CInt(hsbOffsetHome.Value)
+        intLoop = hsbOffsetHome.Value
 
         ' Hex of a negative Integer is its 8-digit two's complement, and only the low 16 bits are
         ' kept. Example: 300 gives "0000012C", sent as "O", 1, 44; -1 gives 255, 255.
@@ -211,7 +211,7 @@ Partial Public Class fclsFormMain
         gstrPar(20) = "HO" & strTemp 'Home Offset Parameter
 
 
-        intLoop = CInt(hsbPwrOnDelay.Value)
+        intLoop = hsbPwrOnDelay.Value
         ' Adding 128 sets the high bit for delays 0 to 127, so 20 becomes 148. And 255 keeps only
         ' the low byte, so a delay of 128 or more wraps: 130 becomes 2.
         intLoop += 128
@@ -222,7 +222,7 @@ Partial Public Class fclsFormMain
         ' PG, IG and DG split the value into two hex digits, one per byte, with 128 added to the
         ' first. Example: 90 (&H5A) is sent as 133 and 10. Only the first two hex digits are read,
         ' so the value must stay within 0 to 255.
-        intLoop = CInt(hsbGainProp.Value)
+        intLoop = hsbGainProp.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(2, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 1))
@@ -232,7 +232,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(22) = "PG" & strTemp 'PROPORTIONAL GAIN + 128
 
-        intLoop = CInt(hsbGainIntg.Value)
+        intLoop = hsbGainIntg.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(2, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 1))
@@ -242,7 +242,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(23) = "IG" & strTemp 'INTEGRAL GAIN + 128
 
-        intLoop = CInt(hsbGainDerv.Value)
+        intLoop = hsbGainDerv.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(2, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 1))
@@ -257,7 +257,7 @@ Partial Public Class fclsFormMain
         ' 32768 or more pushes that sum past 255, and the Byte assignment throws
         ' OverflowException, so keep the value within 0 to 32767. Example: 1000 is "03E8", sent as
         ' 131 and 232.
-        intLoop = CInt(hsbPositionEmg.Value)
+        intLoop = hsbPositionEmg.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -267,7 +267,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(25) = "DP" & strTemp 'STROKE EMERGENCY STOP POSITION + 32k
 
-        intLoop = CInt(hsbCutoffLT.Value)
+        intLoop = hsbCutoffLT.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -277,7 +277,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(26) = "LC" & strTemp 'LOAD CUTOFF LOWER TOLERANCE + 32k
 
-        intLoop = CInt(hsbCutoffUT.Value)
+        intLoop = hsbCutoffUT.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -287,7 +287,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(27) = "UC" & strTemp 'LOAD CUTOFF UPPER TOLERANCE + 32k
 
-        intLoop = CInt(hsbFollowError.Value)
+        intLoop = hsbFollowError.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -309,7 +309,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(29) = "FT" & strTemp 'FAULT TIME DELAY + 32k
 
-        intLoop = CInt(hsbPositionRet.Value)
+        intLoop = hsbPositionRet.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -319,7 +319,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(30) = "SL" & strTemp 'STROKE LOWER + 32k
 
-        intLoop = CInt(hsbPositionExt.Value)
+        intLoop = hsbPositionExt.Value
         strTemp = Hex(intLoop)
         strTemp = strTemp.PadLeft(4, "0"c)
         bytData2 = Val("&H" & strTemp.Substring(0, 2))
@@ -329,7 +329,7 @@ Partial Public Class fclsFormMain
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         gstrPar(31) = "SH" & strTemp 'STROKE UPPER + 32k
 
-        intLoop = CInt(hsbPositionSer.Value) 'ANALOG SERVO INPUT (20% to  80%)
+        intLoop = hsbPositionSer.Value 'ANALOG SERVO INPUT (20% to  80%)
         ' Values under 819 are sent as 0 only in 4-20mA follow mode. In 10V mode the value goes
         ' out unchanged as decimal, so 2048 gives "SS2048".
         If optFollow420.Checked Then
