@@ -27,26 +27,26 @@ Partial Public Class fclsFormMain
         ' Setting a scroll bar's Value outside its Minimum..Maximum throws
         ' ArgumentOutOfRangeException. That ends the upload with the earlier controls already
         ' changed, and the same holds for every field below and for nudMPoles.
-        Me.hsbGainProp.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbGainProp.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(2, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(3, 1))
-        Me.hsbGainIntg.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbGainIntg.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(4, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(5, 1))
-        Me.hsbGainDerv.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbGainDerv.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(6, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(7, 1))
-        Me.hsbCurrentPeak.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbCurrentPeak.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(8, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(9, 1))
-        Dim lngHex As Long = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Dim lngHex As Long = barrHexByte1(0) * 256 + barrHexByte2(0)
         Me.hsbOffset.Value = CInt(Val("&H" + (Hex(lngHex))))
 
 
         ' Characters 10 to 13 and 16 to 20 are not read by this method.
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(14, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(15, 1))
-        lngHex = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        lngHex = barrHexByte1(0) * 256 + barrHexByte2(0)
         Me.hsbOffsetHome.Value = CInt(Val("&H" + (Hex(lngHex))))
         ' Only the second character of this pair is read, and position 4 of its BitSet string
         ' drives chkResZero. Positions index the string BitSet returns, which must be at least 8
@@ -61,19 +61,19 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(22, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(23, 1))
-        Me.hsbGainScale.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbGainScale.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(24, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(25, 1))
-        Me.hsbSpdExt.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbSpdExt.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(26, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(27, 1))
-        Me.hsbDeadband.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbDeadband.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(28, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(29, 1))
-        Me.hsbSpdHome.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbSpdHome.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         Dim strBit As String
         Dim sngDistance As Single
@@ -83,7 +83,7 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(30, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(31, 1))
-        Me.hsbCurrentHome.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbCurrentHome.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         ' Only the low byte of this pair selects the failure mode. Values other than 0 to 3 leave
         ' all four fail options as they were.
@@ -102,15 +102,15 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(34, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(35, 1))
-        Me.hsbCurrentSeat.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbCurrentSeat.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(36, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(37, 1))
-        Me.hsbSpdMoveLOR.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbSpdMoveLOR.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(38, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(39, 1))
-        Me.hsbSpdRet.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbSpdRet.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         ' Character 59 is a flag byte, decoded before characters 42 to 53. Each test below reads
         ' one position of its BitSet string.
@@ -172,26 +172,26 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(42, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(43, 1))
-        Me.hsbCutoffLT.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbCutoffLT.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(44, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(45, 1))
-        Me.hsbCutoffUT.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbCutoffUT.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(46, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(47, 1))
-        Me.hsbPositionEmg.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbPositionEmg.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(48, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(49, 1))
-        Me.hsbPwrOnDelay.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbPwrOnDelay.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(50, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(51, 1))
-        Me.hsbFaultDelay.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbFaultDelay.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(52, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(53, 1))
-        Me.hsbFollowError.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbFollowError.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
         ' The fault checkboxes below are only ever set to True here, never cleared. A box left
         ' checked from an earlier upload stays checked unless FaultUncheck clears it, so keep the
         ' call ahead of them.
@@ -296,7 +296,7 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(60, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(61, 1))
-        Me.hsbAccel.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbAccel.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(62, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(63, 1))
@@ -324,11 +324,11 @@ Partial Public Class fclsFormMain
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(70, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(71, 1))
-        Me.hsbPositionRet.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbPositionRet.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(72, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(73, 1))
-        Me.hsbPositionExt.Value = CInt(barrHexByte1(0) * 256 + barrHexByte2(0))
+        Me.hsbPositionExt.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
     End Sub
 
 End Class
