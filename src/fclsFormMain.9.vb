@@ -53,7 +53,7 @@ Partial Public Class fclsFormMain
         ' long because later tests read index 7.
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(21, 1))
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(4, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(4, 1) = "1" Then
             Me.chkResZero.Checked = True
         Else
             Me.chkResZero.Checked = False
@@ -118,7 +118,7 @@ Partial Public Class fclsFormMain
 
         ' A "1" at position 0 forces stall-and-limit homing, and positions 4 and 5 are then
         ' ignored. Otherwise those two positions pick one of the four other homing options.
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(0, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(0, 1) = "1" Then
             Me.optHomeStallLimit.Checked = True
         Else
             Select Case Me.BitSet(barrHexByte2(0)).Substring(4, 2)
@@ -135,7 +135,7 @@ Partial Public Class fclsFormMain
 
         ' Setting Checked alone raises CheckedChanged but not Click, so Select and PerformClick
         ' are what run any Click handler of the follow options.
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(1, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(1, 1) = "1" Then
             Me.optFollow10v.Checked = True
             Me.optFollow10v.Select()
             Me.optFollow10v.PerformClick()
@@ -146,25 +146,25 @@ Partial Public Class fclsFormMain
         End If
 
         ' The torque flag is inverted: a "1" unchecks chkTorque.
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(2, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(2, 1) = "1" Then
             Me.chkTorque.Checked = False
         Else
             Me.chkTorque.Checked = True
         End If
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(3, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(3, 1) = "1" Then
             Me.optHomeExt.Checked = True
         Else
             Me.optHomeRet.Checked = True
         End If
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(6, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(6, 1) = "1" Then
             Me.mnuDuplex.Checked = True
         Else
             Me.mnuDuplex.Checked = False
         End If
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(7, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(7, 1) = "1" Then
             Me.opt4maExt.Checked = True
         Else
             Me.opt4maRet.Checked = True
@@ -205,40 +205,40 @@ Partial Public Class fclsFormMain
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(54, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(55, 1))
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(7, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(7, 1) = "1" Then
             Me.chkFltOutput13.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(6, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(6, 1) = "1" Then
             Me.chkFltOutput12.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(5, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(5, 1) = "1" Then
             Me.chkFltOutput11.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(3, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(3, 1) = "1" Then
             Me.chkFltOutput23.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(2, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(2, 1) = "1" Then
             Me.chkFltOutput22.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(1, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(1, 1) = "1" Then
             Me.chkFltOutput21.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(7, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(7, 1) = "1" Then
             Me.chkFltOutput33.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(6, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(6, 1) = "1" Then
             Me.chkFltOutput32.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(5, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(5, 1) = "1" Then
             Me.chkFltOutput31.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(3, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(3, 1) = "1" Then
             Me.chkFltOutput43.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(2, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(2, 1) = "1" Then
             Me.chkFltOutput42.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(1, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(1, 1) = "1" Then
             Me.chkFltOutput41.Checked = True
         End If
 
@@ -249,40 +249,40 @@ Partial Public Class fclsFormMain
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(56, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(57, 1))
 
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(7, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(7, 1) = "1" Then
             Me.chkFltOutput53.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(6, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(6, 1) = "1" Then
             Me.chkFltOutput52.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(5, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(5, 1) = "1" Then
             Me.chkFltOutput51.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(3, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(3, 1) = "1" Then
             Me.chkFltOutput63.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(2, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(2, 1) = "1" Then
             Me.chkFltOutput62.Checked = True
         End If
-        If Me.BitSet(barrHexByte2(0)).ToString().Substring(1, 1) = "1" Then
+        If Me.BitSet(barrHexByte2(0)).Substring(1, 1) = "1" Then
             Me.chkFltOutput61.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(7, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(7, 1) = "1" Then
             Me.chkFltOutput73.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(6, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(6, 1) = "1" Then
             Me.chkFltOutput72.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(5, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(5, 1) = "1" Then
             Me.chkFltOutput71.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(3, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(3, 1) = "1" Then
             Me.chkFltOutput83.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(2, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(2, 1) = "1" Then
             Me.chkFltOutput82.Checked = True
         End If
-        If Me.BitSet(barrHexByte1(0)).ToString().Substring(1, 1) = "1" Then
+        If Me.BitSet(barrHexByte1(0)).Substring(1, 1) = "1" Then
             Me.chkFltOutput81.Checked = True
         End If
 
