@@ -570,12 +570,10 @@ Partial Public Class fclsFormMain
     ''' runs. Only its last character is used.
     ''' </summary>
     Public Sub ScaleFactor()
-        Dim intScaleOffset As Integer
         Dim sngStroke As Single
         Dim strTemp As String = ""
         Dim strVersion As String
 
-        intScaleOffset = hsbOffset.Value
         FormatNumber(txtStroke.Text, strTemp)
         sngStroke = Val(strTemp)
 

@@ -75,11 +75,8 @@ Partial Public Class fclsFormMain
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(29, 1))
         Me.hsbSpdHome.Value = barrHexByte1(0) * 256 + barrHexByte2(0)
 
-        Dim strBit As String
         Dim sngDistance As Single
         Dim sngLead As Single
-
-        strBit = Mid(strHexData2, 31, 2)
 
         barrHexByte1 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(30, 1))
         barrHexByte2 = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(strHexData2.Substring(31, 1))
@@ -241,8 +238,6 @@ Partial Public Class fclsFormMain
         If Me.BitSet(barrHexByte1(0)).Substring(1, 1) = "1" Then
             Me.chkFltOutput41.Checked = True
         End If
-
-        strBit = Mid(strHexData2, 57, 2)
 
         ' Same layout as characters 54 and 55: character 57 serves outputs 51 to 63, and character
         ' 56 outputs 71 to 83.
