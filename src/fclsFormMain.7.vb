@@ -19,7 +19,6 @@ Partial Public Class fclsFormMain
         Dim sngStroke As Single
         Dim sngLead As Single
         Dim strTemp As String
-        Dim strTemp2 As String
 
         Dim mstrTemp As String
         mstrTemp = ""
@@ -41,8 +40,7 @@ Partial Public Class fclsFormMain
         ' fits four digits.
         sngRes = 10000 / sngRevPerStroke
         sngRes = Fix(sngRes)
-        strTemp2 = Format(sngRes, "0000")
-        gstrPar(1) = "RC" & strTemp2 'PROGRAM RESOLUTION
+        gstrPar(1) = "RC" & Format(sngRes, "0000") 'PROGRAM RESOLUTION
 
         ' CInt rounds to nearest: 500 gives 24.18, sent as "MV24". Format "00" pads to two digits
         ' but does not cut longer results. The other 0.048363 speeds and currents follow the same

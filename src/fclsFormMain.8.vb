@@ -385,13 +385,11 @@ Partial Public Class fclsFormMain
     Public Function CharData(ByVal intDecimal As Integer) As String
 
         Dim bytBuff(1) As Byte
-        Dim strTemp As String
 
         bytBuff(0) = Int(intDecimal / 256)
         bytBuff(1) = intDecimal Mod 256
 
-        strTemp = New String(System.Text.Encoding.GetEncoding(Me.gstrEncoding).GetChars(bytBuff))
-        Return strTemp
+        Return New String(System.Text.Encoding.GetEncoding(Me.gstrEncoding).GetChars(bytBuff))
 
     End Function
 
@@ -419,7 +417,6 @@ Partial Public Class fclsFormMain
     Public Sub InitRead()
 
         Dim intCount As Integer
-        Dim strPortSet As String
         Dim iLine As Byte
         Dim port As New ToolStripMenuItem
         Try
@@ -480,8 +477,7 @@ Partial Public Class fclsFormMain
                 .BaudRate = 19200
             End With
 
-            strPortSet = "  Port setting: " & Me.gstrPort.Substring(8, 4) & "  "
-            Me.StatusBar1.Panels(1).Text = strPortSet
+            Me.StatusBar1.Panels(1).Text = "  Port setting: " & Me.gstrPort.Substring(8, 4) & "  "
         Catch ex As Exception
             FileErrTrap()
         End Try
