@@ -43,7 +43,6 @@ Partial Public Class fclsFormMain
             ' three-character parameter makes five bytes. This needs gstrEncoding to yield exactly
             ' one byte per character.
             ReDim bytPtcolTXBuff(gstrPar(intIndex).Length + 1)
-            ReDim bytParByte(gstrPar(intIndex).Length - 1)
             bytParByte = System.Text.Encoding.GetEncoding(gstrEncoding).GetBytes(gstrPar(intIndex))
             bytPtcolTXBuff(0) = CByte(bytHexIDCode And 255)
             For intX = 0 To gstrPar(intIndex).Length - 1
@@ -263,7 +262,6 @@ Partial Public Class fclsFormMain
     ''' stays open.
     ''' </summary>
     Public Sub CommSetup(ByRef blnSetup As Boolean)
-        Dim blnSearch As Boolean = True
         Dim blnStop As Boolean = False
         Dim strMsg As String
         Dim bytWrTempBuff(3) As Byte
@@ -379,7 +377,7 @@ Partial Public Class fclsFormMain
                 sbpPanel3.Text = "Auto-detect failed"
                 blnSetup = False
                 Exit Sub
-            ElseIf blnStop = blnSearch Then
+            Else
                 ' ID "99" would make SingleSend's first byte &H99 + &H90 = &H129, which CByte
                 ' rejects; "09" gives &H99.
                 If gstrVersion.Substring(1, 1) = "R" And Me.txtIDNumber.Text = "99" Then
