@@ -621,7 +621,7 @@ Partial Public Class fclsFormMain
         KeyOK = True
 
         ' Backspace, period and comma are allowed along with the digits.
-        If KeyAscii = 8 Or KeyAscii = 46 Or KeyAscii = 44 Then Exit Function
+        If KeyAscii = Asc(ControlChars.Back) Or KeyAscii = Asc(".") Or KeyAscii = Asc(",") Then Exit Function
         If KeyAscii < Asc("0") Or KeyAscii > Asc("9") Then KeyOK = False
 
     End Function
