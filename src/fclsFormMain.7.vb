@@ -99,8 +99,8 @@ Partial Public Class fclsFormMain
         ' after home, 32 = torque shutoff unchecked, 64 = 10V follow. Example: stall home, extend
         ' after home and torque unchecked give 4 + 16 + 32 = 52.
         bytData1 = 0
-        If opt4maExt.Checked = True Then bytData1 += 1 '0-4ma=extend 1=4-20ma=retract /////DONE
-        If mnuDuplex.Checked = True Then bytData1 += 2  'MENU/"BUT IMPEMENT ON SINGLE, DUPLEX, DUAL ////DONE
+        If opt4maExt.Checked = True Then bytData1 += 1 '1 = 4-20mA on extend
+        If mnuDuplex.Checked = True Then bytData1 += 2  'MENU/"BUT IMPEMENT ON SINGLE, DUPLEX, DUAL
         Select Case True
             Case optHomeStall.Checked
                 bytData1 += 4 '4 'HOME TYPE is hybrid limit switch/torque
@@ -111,12 +111,12 @@ Partial Public Class fclsFormMain
             Case optHomeStallLimit.Checked
                 bytData1 += 128 'HOME TYPE is STALL LIMIT
         End Select
-        If optHomeExt.Checked Then bytData1 += 16  'SEQUENCEG RESPONSE.   //////DONE
+        If optHomeExt.Checked Then bytData1 += 16  'SEQUENCEG RESPONSE.
         'Retract after home is 0
         '1 = Extend after Home
         'Duplex additional bit is 2
-        If chkTorque.Checked = False Then bytData1 += 32 'TORQUE SHUTOFF////DONE
-        If optFollow10v.Checked Then bytData1 += 64 'FOLLOW BY  /////DONE
+        If chkTorque.Checked = False Then bytData1 += 32 'TORQUE SHUTOFF
+        If optFollow10v.Checked Then bytData1 += 64 'FOLLOW BY
         bytData(0) = bytData1
         ' GetChars gives one character per byte only with a single-byte code page, and only then
         ' does the parameter keep its expected length. GetEncoding throws if gstrEncoding is not a
@@ -638,9 +638,9 @@ Partial Public Class fclsFormMain
         End Select
 
         '32 for torque shutoff
-        If chkTorque.Checked = False Then bytData1 += 32 'TORQUE SHUTOFF////DONE
+        If chkTorque.Checked = False Then bytData1 += 32 'TORQUE SHUTOFF
         '''''''''''''''''''''''''''''''''''''''''''''''
-        'SEQUENCEG RESPONSE.   //////DONE
+        'SEQUENCEG RESPONSE.
         'Retract after home is 0
         'Extend after Home is 16 (&H10)
         '0 for retract after home
@@ -651,7 +651,7 @@ Partial Public Class fclsFormMain
                 bytData1 += 16
         End Select
         '(Retract after home is 0  1 = Extend after Home   Duplex additional bit is 2)
-        If mnuDuplex.Checked = True Then bytData1 += 2 'DUPLE MENUBUT IMPEMENT ON SINGLE, DUPLEX, DUAL ////DONE
+        If mnuDuplex.Checked = True Then bytData1 += 2 'DUPLE MENUBUT IMPEMENT ON SINGLE, DUPLEX, DUAL
         '0 for 0-4ma retract signal
         '1 = 4-20ma signal
         Select Case True
