@@ -155,19 +155,19 @@ Partial Public Class fclsFormMain
         ' Each output takes three bits: 1, 2 and 4 for the first output of a pair, and 16, 32 and
         ' 64 for the second. Bits 8 and 128 are never set. Outputs 3 and 4 go in the first byte
         ' sent. Example: 13 and 21 checked give 65.
-        If chkFltOutput13.Checked = True Then bytData1 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput12.Checked = True Then bytData1 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput11.Checked = True Then bytData1 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput23.Checked = True Then bytData1 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput22.Checked = True Then bytData1 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput21.Checked = True Then bytData1 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput13.Checked = True Then bytData1 += 1
+        If chkFltOutput12.Checked = True Then bytData1 += 2
+        If chkFltOutput11.Checked = True Then bytData1 += 4
+        If chkFltOutput23.Checked = True Then bytData1 += 16
+        If chkFltOutput22.Checked = True Then bytData1 += 32
+        If chkFltOutput21.Checked = True Then bytData1 += 64
 
-        If chkFltOutput33.Checked = True Then bytData2 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput32.Checked = True Then bytData2 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput31.Checked = True Then bytData2 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput43.Checked = True Then bytData2 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput42.Checked = True Then bytData2 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput41.Checked = True Then bytData2 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput33.Checked = True Then bytData2 += 1
+        If chkFltOutput32.Checked = True Then bytData2 += 2
+        If chkFltOutput31.Checked = True Then bytData2 += 4
+        If chkFltOutput43.Checked = True Then bytData2 += 16
+        If chkFltOutput42.Checked = True Then bytData2 += 32
+        If chkFltOutput41.Checked = True Then bytData2 += 64
         bytData(0) = bytData2
         bytData(1) = bytData1
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
@@ -176,19 +176,19 @@ Partial Public Class fclsFormMain
         bytData1 = 0
         bytData2 = 0
 
-        If chkFltOutput53.Checked = True Then bytData1 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput52.Checked = True Then bytData1 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput51.Checked = True Then bytData1 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput63.Checked = True Then bytData1 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput62.Checked = True Then bytData1 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput61.Checked = True Then bytData1 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput53.Checked = True Then bytData1 += 1
+        If chkFltOutput52.Checked = True Then bytData1 += 2
+        If chkFltOutput51.Checked = True Then bytData1 += 4
+        If chkFltOutput63.Checked = True Then bytData1 += 16
+        If chkFltOutput62.Checked = True Then bytData1 += 32
+        If chkFltOutput61.Checked = True Then bytData1 += 64
 
-        If chkFltOutput73.Checked = True Then bytData2 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput72.Checked = True Then bytData2 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput71.Checked = True Then bytData2 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput83.Checked = True Then bytData2 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput82.Checked = True Then bytData2 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput81.Checked = True Then bytData2 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput73.Checked = True Then bytData2 += 1
+        If chkFltOutput72.Checked = True Then bytData2 += 2
+        If chkFltOutput71.Checked = True Then bytData2 += 4
+        If chkFltOutput83.Checked = True Then bytData2 += 16
+        If chkFltOutput82.Checked = True Then bytData2 += 32
+        If chkFltOutput81.Checked = True Then bytData2 += 64
         bytData(0) = bytData2
         bytData(1) = bytData1
         strTemp = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
@@ -573,41 +573,40 @@ Partial Public Class fclsFormMain
         bytData1 = 0
         bytData2 = 0
         ' Same two bytes, in the same order, as "O1" in OldDataDL; the next group matches "O2".
-        If chkFltOutput13.Checked = True Then bytData1 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput12.Checked = True Then bytData1 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput11.Checked = True Then bytData1 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput23.Checked = True Then bytData1 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput22.Checked = True Then bytData1 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput21.Checked = True Then bytData1 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput13.Checked = True Then bytData1 += 1
+        If chkFltOutput12.Checked = True Then bytData1 += 2
+        If chkFltOutput11.Checked = True Then bytData1 += 4
+        If chkFltOutput23.Checked = True Then bytData1 += 16
+        If chkFltOutput22.Checked = True Then bytData1 += 32
+        If chkFltOutput21.Checked = True Then bytData1 += 64
 
-        If chkFltOutput33.Checked = True Then bytData2 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput32.Checked = True Then bytData2 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput31.Checked = True Then bytData2 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput43.Checked = True Then bytData2 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput42.Checked = True Then bytData2 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput41.Checked = True Then bytData2 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput33.Checked = True Then bytData2 += 1
+        If chkFltOutput32.Checked = True Then bytData2 += 2
+        If chkFltOutput31.Checked = True Then bytData2 += 4
+        If chkFltOutput43.Checked = True Then bytData2 += 16
+        If chkFltOutput42.Checked = True Then bytData2 += 32
+        If chkFltOutput41.Checked = True Then bytData2 += 64
         bytData(0) = bytData2
         bytData(1) = bytData1
         strDataset = strDataset & System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
         '''''''''''''''''''''''''''''''''''
-        'Valve menu
         bytData1 = 0
         bytData2 = 0
         '''''''''''''''''''''''''''''''''''''
         'Fault output states
-        If chkFltOutput53.Checked = True Then bytData1 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput52.Checked = True Then bytData1 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput51.Checked = True Then bytData1 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput63.Checked = True Then bytData1 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput62.Checked = True Then bytData1 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput61.Checked = True Then bytData1 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput53.Checked = True Then bytData1 += 1
+        If chkFltOutput52.Checked = True Then bytData1 += 2
+        If chkFltOutput51.Checked = True Then bytData1 += 4
+        If chkFltOutput63.Checked = True Then bytData1 += 16
+        If chkFltOutput62.Checked = True Then bytData1 += 32
+        If chkFltOutput61.Checked = True Then bytData1 += 64
 
-        If chkFltOutput73.Checked = True Then bytData2 += 1 'UNIVERSAL OUTPUT 1
-        If chkFltOutput72.Checked = True Then bytData2 += 2 'UNIVERSAL OUTPUT 1
-        If chkFltOutput71.Checked = True Then bytData2 += 4 'UNIVERSAL OUTPUT 1
-        If chkFltOutput83.Checked = True Then bytData2 += 16  'UNIVERSAL OUTPUT 1
-        If chkFltOutput82.Checked = True Then bytData2 += 32 'UNIVERSAL OUTPUT 1
-        If chkFltOutput81.Checked = True Then bytData2 += 64 'UNIVERSAL OUTPUT 1
+        If chkFltOutput73.Checked = True Then bytData2 += 1
+        If chkFltOutput72.Checked = True Then bytData2 += 2
+        If chkFltOutput71.Checked = True Then bytData2 += 4
+        If chkFltOutput83.Checked = True Then bytData2 += 16
+        If chkFltOutput82.Checked = True Then bytData2 += 32
+        If chkFltOutput81.Checked = True Then bytData2 += 64
         bytData(0) = bytData2
         bytData(1) = bytData1
         strDataset = strDataset & System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData, 0, 2)
