@@ -21,8 +21,6 @@ Partial Public Class fclsFormMain
     ''' </summary>
     Public g_AppFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Contoso Engineering\SL3Px Positioner"
 
-    'Required by the Windows Form Designer
-
     ''' <summary>
     ''' The controls exist only after InitializeComponent runs, so no code may use them before this
     ''' call.
