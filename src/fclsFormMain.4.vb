@@ -5,7 +5,7 @@ Partial Public Class fclsFormMain
 
     Public gblnReset As Boolean = True
     Public gblnFromMonitor As Boolean = False
-    Public gstrVersion As String = "S" 'Set at startup either "S" or "V"
+    Public gstrVersion As String = "S" 'Set at startup either "S" or "R"
     ''' <summary>
     ''' Windows-1252 stores every character in exactly one byte, so a string's length equals its
     ''' byte count when sent.

@@ -52,7 +52,7 @@ Partial Public Class fclsFormMain
             strParToSend = New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytPtcolTXBuff, 0, intX + 2))
             ' Write(String) encodes with srlPort.Encoding, so that encoding must turn these
             ' characters back into the same bytes.
-            srlPort.Write(strParToSend) 'firstbyte ID
+            srlPort.Write(strParToSend) 'ID, parameter, CR
             ' This loop and the 50 ms loop after it busy-wait, keeping the UI thread blocked for
             ' the whole exchange.
             Do
@@ -65,7 +65,7 @@ Partial Public Class fclsFormMain
             ' compares the reply against.
             Select Case intIndex
                 Case 21 To 31
-                    ' Send second byte without bit 8 set
+                    ' Clear bit 8 of the third character
                     strStart = gstrPar(intIndex).Substring(0, 2)
                     bytParPrm = Asc(gstrPar(intIndex).Substring(2, 1))
                     ' In cases 22 to 24, a third character below Chr(80) leaves bytParPrm + 48
@@ -73,7 +73,7 @@ Partial Public Class fclsFormMain
                     ' to 31 mask with &HFF instead, so -1 becomes 255 there.
                     bytParPrm = bytParPrm - 128
                     Select Case intIndex
-                        Case 21    ' Pump running PP, P5 uses bit 7 to indicate
+                        Case 21    ' Power-on delay DY
                             bytParByte(0) = CByte((bytParPrm And &HFF))
                             gstrPar(intIndex) = strStart & New String(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytParByte, 0, 1))
                         Case 22 To 24
@@ -378,8 +378,8 @@ Partial Public Class fclsFormMain
                 blnSetup = False
                 Exit Sub
             Else
-                ' ID "99" would make SingleSend's first byte &H99 + &H90 = &H129, which CByte
-                ' rejects; "09" gives &H99.
+                ' ID "99" would make SingleSend's first byte &H99 + &H90 = &H129, of which the
+                ' frame takes the low byte &H29; "09" gives &H99.
                 If gstrVersion.Substring(1, 1) = "R" And Me.txtIDNumber.Text = "99" Then
                     ' set default comport address to 09
                     With Me.txtIDNumber
@@ -388,8 +388,7 @@ Partial Public Class fclsFormMain
                     End With
                     Me.sbpPanel2.Text = "  Current Unit ID# 09  "
                 End If
-                ' gblnFromScan is cleared only on success, so after a failed scan UniRead keeps
-                ' skipping its no-reply message.
+                ' gblnFromScan is cleared here only on success.
                 gblnFromScan = False
                 sbpPanel3.Text = "Auto-detect enabled"
                 Call ScaleFactor()
@@ -409,7 +408,7 @@ Partial Public Class fclsFormMain
         Dim intPosition As Integer
         Dim strFormatted As String
         Select Case bytIndex
-            Case 1  ' ext/ret position value
+            Case 1  ' home offset value
                 intPosition = Me.hsbOffsetHome.Value
                 Me.lblOffsetHome.Text = Format$(intPosition * gsngScaleFact(0), "00.000")
             Case 2 ' emergency position value
@@ -508,7 +507,7 @@ Partial Public Class fclsFormMain
                 ' ResetColor sets it back to white.
                 sngTemp = (SpeedHSBVal * 0.02443 * sngLead)
                 Me.lblSpdExt.Text = Format$(sngTemp, "00.00")
-            Case 2 'Extend and Retract speed settings
+            Case 2 'Home speed
                 SpeedHSBVal = Me.hsbSpdHome.Value
                 Me.lblSpdHome.BackColor = Color.Yellow
                 sngTemp = (SpeedHSBVal * 0.02443 * sngLead)

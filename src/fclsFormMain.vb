@@ -45,7 +45,7 @@ Partial Public Class fclsFormMain
     ''' </summary>
     Public gbytEcho As Byte
     ''' <summary>
-    ''' These three arrays are declared without bounds, so each is Nothing until ReDim gives it a
+    ''' These two arrays are declared without bounds, so each is Nothing until ReDim gives it a
     ''' size. Indexing one or reading its Length before then throws NullReferenceException. ReDim
     ''' without Preserve discards the existing contents.
     ''' </summary>
