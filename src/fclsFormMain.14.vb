@@ -503,7 +503,7 @@ Partial Public Class fclsFormMain
     End Sub
 
     Sub FillCOMMenu()
-        Dim blnDuplicate As Boolean
+        Dim blnNew As Boolean
         Dim i, j As Integer
         Dim mnuCOMItem As New Windows.Forms.ToolStripMenuItem
         Dim strFiller As String = ""
@@ -526,11 +526,11 @@ Partial Public Class fclsFormMain
                 mnuCOMItem.Name = "mnu" & strPortNames(j).ToString
                 mnuCOMItem.Text = strPortNames(j).ToString
                 ' Skip names GetPortNames returns more than once.
-                blnDuplicate = True         'see if name is in the list already
+                blnNew = True         'see if name is in the list already
                 For i = 0 To mnuPortSet.DropDownItems.Count - 1
-                    If mnuCOMItem.Name = mnuPortSet.DropDownItems(i).Name Then blnDuplicate = False
+                    If mnuCOMItem.Name = mnuPortSet.DropDownItems(i).Name Then blnNew = False
                 Next
-                If blnDuplicate = True Then
+                If blnNew = True Then
                     mnuPortSet.DropDownItems.Add(mnuCOMItem)
                     If strExisting <> "" AndAlso mnuCOMItem.Name = strExisting Then mnuCOMItem.Checked = True
                 End If
@@ -545,16 +545,16 @@ Partial Public Class fclsFormMain
         Try
             Dim mnuCOMItem As New Windows.Forms.ToolStripMenuItem
             Dim tmpMenuItem As New System.Windows.Forms.ToolStripMenuItem
-            Dim intTemp As Integer = 0
+            Dim intSelected As Integer = 0
 
-            ' If no item reports Selected, intTemp stays 0 and the first port is chosen. Exactly
+            ' If no item reports Selected, intSelected stays 0 and the first port is chosen. Exactly
             ' one item is left checked.
             For i = 0 To mnuPortSet.DropDownItems.Count - 1
-                If mnuPortSet.DropDownItems(i).Selected = True Then intTemp = i
+                If mnuPortSet.DropDownItems(i).Selected = True Then intSelected = i
                 mnuCOMItem = mnuPortSet.DropDownItems(i)
                 mnuCOMItem.Checked = False
             Next
-            mnuCOMItem = mnuPortSet.DropDownItems(intTemp)
+            mnuCOMItem = mnuPortSet.DropDownItems(intSelected)
             mnuCOMItem.Checked = True
 
             srlPort.PortName = mnuCOMItem.Text
