@@ -14,8 +14,6 @@ Partial Public Class fclsFormMain
         Dim strSend As String
         Dim strNumSend As String
         Dim strReceive As String = ""
-        Dim bytData As Byte
-        Dim bytCommand As Byte
         Dim sngWaitTime As Double
         Dim strData As String
 
@@ -91,13 +89,11 @@ Partial Public Class fclsFormMain
             ' payload, a zero byte then the ID, and reports success without a readback.
             Select Case gstrVersion
                 Case "S"
-                    bytCommand = 62
-                    bytData = 1
                     gblnVersionS = True
                     bytSend(0) = 0
                     strReceive = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytSend, 0, 1)
                     strReceive = strReceive & strSend
-                    Call OmniSend(bytCommand, bytData, strReceive)
+                    Call OmniSend(62, 1, strReceive)
 
                 Case "R"
                     gbytEcho = 0
@@ -194,9 +190,6 @@ Partial Public Class fclsFormMain
 
     Private Sub btnSendPosExt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendPosExt.Click
         Dim blnPort As Boolean = True
-        Dim bytCommand, bytData As Byte
-        Dim intPoint As Integer
-        Dim strPoint As String
 
         Try
             ' The same detect-or-manual setup block appears in all four send handlers, so a change
@@ -243,13 +236,8 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytCommand = 36
-                    bytData = 1
-                    intPoint = hsbPositionExt.Value
-                    strPoint = CharData(intPoint)
-
                     gblnVersionS = True
-                    Call OmniSend(bytCommand, bytData, strPoint)
+                    Call OmniSend(36, 1, CharData(hsbPositionExt.Value))
 
                 Case "R"
                     Call SingleSend(31)
@@ -266,9 +254,6 @@ Partial Public Class fclsFormMain
 
     Private Sub btnSendPosRet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendPosRet.Click
         Dim blnPort As Boolean = True
-        Dim bytCommand, bytData As Byte
-        Dim intPoint As Integer
-        Dim strPoint As String
 
         Try
             If mnuAutoDetect.Checked Then
@@ -313,13 +298,8 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytCommand = 35
-                    bytData = 1
-                    intPoint = hsbPositionRet.Value
-                    strPoint = CharData(intPoint)
-
                     gblnVersionS = True
-                    Call OmniSend(bytCommand, bytData, strPoint)
+                    Call OmniSend(35, 1, CharData(hsbPositionRet.Value))
 
                 Case "R"
                     Call SingleSend(30)
@@ -336,7 +316,6 @@ Partial Public Class fclsFormMain
 
     Private Sub btnSendRefSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendRefSource.Click
         Dim blnPort As Boolean = True
-        Dim bytCommand, bytData As Byte
         Dim intPoint As Integer = hsbPositionSer.Value
         Dim strPoint As String
         Dim bytData2(0 To 6) As Byte
@@ -379,9 +358,6 @@ Partial Public Class fclsFormMain
 
             Select Case gstrVersion
                 Case "S"
-                    bytCommand = 20
-                    bytData = 1
-
                     gblnVersionS = True
 
                     ' At 818, the slider position shown as 00.000 in 4-20 mode, two zero bytes are
@@ -394,7 +370,7 @@ Partial Public Class fclsFormMain
                         strPoint = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytData2, 0, 2)
                     End If
 
-                    Call OmniSend(bytCommand, bytData, strPoint)
+                    Call OmniSend(20, 1, strPoint)
                     lblPositionSer.BackColor = Color.White
 
                 Case "R"
