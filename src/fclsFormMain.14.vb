@@ -15,7 +15,6 @@ Partial Public Class fclsFormMain
         Dim strNumSend As String
         Dim strReceive As String = ""
         Dim sngWaitTime As Double
-        Dim strData As String
 
         bytNum = 0
 
@@ -112,8 +111,7 @@ Partial Public Class fclsFormMain
                     bytSend(2) = &H44
                     bytSend(3) = bytNum
                     bytSend(4) = &HD
-                    strData = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytSend, 0, 5)
-                    srlPort.Write(strData)  'send ID command
+                    srlPort.Write(System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytSend, 0, 5))  'send ID command
                     ' Spin until the write frame has left the output buffer, so the 0.2 s pause
                     ' below is timed from the end of transmission.
                     Do
@@ -140,9 +138,7 @@ Partial Public Class fclsFormMain
                     bytSend(1) = &H49
                     bytSend(2) = &H44
                     bytSend(3) = &HD
-                    strData = System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytSend, 0, 4)
-
-                    Call UniRead(gblnReceived, strReceive, strData) 'read ID number
+                    Call UniRead(gblnReceived, strReceive, System.Text.Encoding.GetEncoding(gstrEncoding).GetChars(bytSend, 0, 4)) 'read ID number
                     If gblnReceived = False Then 'read error
                         With txtIDNumber
                             .BackColor = Color.White
