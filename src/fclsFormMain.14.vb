@@ -495,8 +495,8 @@ Partial Public Class fclsFormMain
 
             For j = 0 To strPortNames.Length - 1
                 mnuCOMItem = New Windows.Forms.ToolStripMenuItem
-                mnuCOMItem.Name = "mnu" & strPortNames(j).ToString
-                mnuCOMItem.Text = strPortNames(j).ToString
+                mnuCOMItem.Name = "mnu" & strPortNames(j)
+                mnuCOMItem.Text = strPortNames(j)
                 ' Skip names GetPortNames returns more than once.
                 blnNew = True         'see if name is in the list already
                 For i = 0 To mnuPortSet.DropDownItems.Count - 1
