@@ -400,8 +400,6 @@ Partial Public Class fclsFormMain
     ''' Asks whether to save when gblnSaved is False. Otherwise it only asks for confirmation.
     ''' </summary>
     Private Sub fclsFormMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim blnExit As Boolean = True
-
         Select Case gblnSaved
             Case False
                 Select Case MessageBox.Show("Control values have changed, save before exiting?", "Confirm Exit", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
@@ -415,9 +413,7 @@ Partial Public Class fclsFormMain
                     Case Windows.Forms.DialogResult.Cancel
                         e.Cancel = True
                 End Select
-            ' blnExit is always True, so this branch handles the already-saved case with a plain
-            ' confirmation.
-            Case blnExit
+            Case True
                 Select Case MessageBox.Show("Are you sure?", "Confirm Exit", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     Case Windows.Forms.DialogResult.Yes
                         e.Cancel = False
