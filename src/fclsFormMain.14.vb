@@ -473,8 +473,7 @@ Partial Public Class fclsFormMain
     Sub FillCOMMenu()
         Dim blnNew As Boolean
         Dim i, j As Integer
-        Dim mnuCOMItem As New Windows.Forms.ToolStripMenuItem
-        Dim strFiller As String = ""
+        Dim mnuCOMItem As Windows.Forms.ToolStripMenuItem
         Dim strPortNames() As String = SerialPort.GetPortNames
         Dim strExisting As String = ""
 
@@ -511,8 +510,7 @@ Partial Public Class fclsFormMain
         Dim i As Integer
 
         Try
-            Dim mnuCOMItem As New Windows.Forms.ToolStripMenuItem
-            Dim tmpMenuItem As New System.Windows.Forms.ToolStripMenuItem
+            Dim mnuCOMItem As Windows.Forms.ToolStripMenuItem
             Dim intSelected As Integer = 0
 
             ' If no item reports Selected, intSelected stays 0 and the first port is chosen. Exactly
