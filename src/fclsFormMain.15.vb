@@ -125,16 +125,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strCurrentHome As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbCurrentHome.Value
-                strCurrentHome = CharData(intTempSlew)
-                OmniSend(15, 1, strCurrentHome)
+                OmniSend(15, 1, CharData(hsbCurrentHome.Value))
 
             Case optVersionR.Checked
 
@@ -159,16 +154,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strCurrentPeak As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbCurrentPeak.Value
-                strCurrentPeak = CharData(intTempSlew)
-                OmniSend(3, 1, strCurrentPeak)
+                OmniSend(3, 1, CharData(hsbCurrentPeak.Value))
 
             Case optVersionR.Checked
 
@@ -194,16 +184,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strCurrentSeat As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbCurrentSeat.Value
-                strCurrentSeat = CharData(intTempSlew)
-                OmniSend(17, 1, strCurrentSeat)
+                OmniSend(17, 1, CharData(hsbCurrentSeat.Value))
 
             Case optVersionR.Checked
 
@@ -228,16 +213,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strCutoffLT As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbCutoffLT.Value
-                strCutoffLT = CharData(intTempSlew)
-                OmniSend(21, 1, strCutoffLT)
+                OmniSend(21, 1, CharData(hsbCutoffLT.Value))
 
             Case optVersionR.Checked
 
@@ -262,16 +242,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strCutoffUT As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbCutoffUT.Value
-                strCutoffUT = CharData(intTempSlew)
-                OmniSend(22, 1, strCutoffUT)
+                OmniSend(22, 1, CharData(hsbCutoffUT.Value))
 
             Case optVersionR.Checked
 
@@ -332,16 +307,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strFaultDelay As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbFaultDelay.Value
-                strFaultDelay = CharData(intTempSlew)
-                OmniSend(25, 1, strFaultDelay)
+                OmniSend(25, 1, CharData(hsbFaultDelay.Value))
 
             Case optVersionR.Checked
 
@@ -366,16 +336,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strFollowError As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbFollowError.Value
-                strFollowError = CharData(intTempSlew)
-                OmniSend(26, 1, strFollowError)
+                OmniSend(26, 1, CharData(hsbFollowError.Value))
 
             Case optVersionR.Checked
 
@@ -400,16 +365,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strGainDeriv As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbGainDerv.Value
-                strGainDeriv = CharData(intTempSlew)
-                OmniSend(2, 1, strGainDeriv)
+                OmniSend(2, 1, CharData(hsbGainDerv.Value))
 
             Case optVersionR.Checked
 
@@ -434,16 +394,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strGainIntg As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbGainIntg.Value
-                strGainIntg = CharData(intTempSlew)
-                OmniSend(1, 1, strGainIntg)
+                OmniSend(1, 1, CharData(hsbGainIntg.Value))
 
             Case optVersionR.Checked
 
@@ -468,16 +423,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strGainProp As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbGainProp.Value
-                strGainProp = CharData(intTempSlew)
-                OmniSend(0, 1, strGainProp)
+                OmniSend(0, 1, CharData(hsbGainProp.Value))
 
             Case optVersionR.Checked
 
@@ -645,16 +595,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strPositionEmg As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbPositionEmg.Value
-                strPositionEmg = CharData(intTempSlew)
-                OmniSend(23, 1, strPositionEmg)
+                OmniSend(23, 1, CharData(hsbPositionEmg.Value))
 
             Case optVersionR.Checked
 
@@ -679,16 +624,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strPwrOnDelay As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbPwrOnDelay.Value
-                strPwrOnDelay = CharData(intTempSlew)
-                OmniSend(24, 1, strPwrOnDelay)
+                OmniSend(24, 1, CharData(hsbPwrOnDelay.Value))
 
             Case optVersionR.Checked
 
@@ -704,9 +644,6 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub lblSpdExt_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblSpdExt.DoubleClick
-        Dim intTempSlew As Integer
-        Dim strSpdExt As String
-
         'do not continue if field was not modified
         If lblSpdExt.BackColor = Color.White Then Exit Sub
 
@@ -718,9 +655,7 @@ Partial Public Class fclsFormMain
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbSpdExt.Value
-                strSpdExt = CharData(intTempSlew)
-                OmniSend(12, 1, strSpdExt)
+                OmniSend(12, 1, CharData(hsbSpdExt.Value))
                 ' Here a good CRC after the send clears the highlight by itself, even if gblnSent
                 ' stays False below.
                 If gblnOkCRC = True Then
@@ -751,16 +686,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strSpdHome As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbSpdHome.Value
-                strSpdHome = CharData(intTempSlew)
-                OmniSend(14, 1, strSpdHome)
+                OmniSend(14, 1, CharData(hsbSpdHome.Value))
 
             Case optVersionR.Checked
 
@@ -785,16 +715,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strSpdMoveLOR As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbSpdMoveLOR.Value
-                strSpdMoveLOR = CharData(intTempSlew)
-                OmniSend(18, 1, strSpdMoveLOR)
+                OmniSend(18, 1, CharData(hsbSpdMoveLOR.Value))
 
             Case optVersionR.Checked
 
@@ -819,16 +744,11 @@ Partial Public Class fclsFormMain
 
         gblnSent = False
 
-        Dim intTempSlew As Integer
-        Dim strSpdRet As String
-
         Select Case True
 
             Case optVersionS.Checked
 
-                intTempSlew = hsbSpdRet.Value
-                strSpdRet = CharData(intTempSlew)
-                OmniSend(19, 1, strSpdRet)
+                OmniSend(19, 1, CharData(hsbSpdRet.Value))
 
             Case optVersionR.Checked
 
