@@ -33,15 +33,15 @@ Partial Public Class fclsFormMain
         Dim strAccel8v As String
 
 
-        Dim bytB5 As Byte
-        Dim bytB6 As Byte
-        Dim bytB7 As Byte
-        Dim bytB8 As Byte
+        Dim bytFracLow As Byte
+        Dim bytWholeLow As Byte
+        Dim bytWholeHigh As Byte
+        Dim bytFracHigh As Byte
 
         Dim lngAccel2008 As Integer
 
         Dim strTemp As String
-        Dim TempV As Long
+        Dim lngFraction As Long
         Dim strA As String
         Dim strB As String
 
@@ -67,26 +67,26 @@ Partial Public Class fclsFormMain
                     strTemp = strTemp.PadLeft(4, "0")
                     strA = strTemp.Substring(0, 2)
                     strB = strTemp.Substring(2, 2)
-                    bytB7 = CByte(Val("&H" & strA))
-                    bytB6 = CByte(Val("&H" & strB))
+                    bytWholeHigh = CByte(Val("&H" & strA))
+                    bytWholeLow = CByte(Val("&H" & strB))
 
                     ' Fraction part: the remainder of 51.2 / feed over the integer part, in whole
                     ' thousandths, times 65. With slider 6 the remainder is 0.2, so Int gives 200,
                     ' and 200 * 65 = 13000 = &H32C8, giving bytes 32 and C8. The largest Int
                     ' result, 999, gives 64935, which still fits in four hex digits.
-                    TempV = CLng(Int((51.2R / sngFastFeed - lngAccel2008) * 1000.0R) * 65.0R)
+                    lngFraction = CLng(Int((51.2R / sngFastFeed - lngAccel2008) * 1000.0R) * 65.0R)
 
-                    strTemp = Hex(TempV)
+                    strTemp = Hex(lngFraction)
                     strTemp = strTemp.PadLeft(4, "0")
                     strA = strTemp.Substring(0, 2)
                     strB = strTemp.Substring(2, 2)
-                    bytB8 = CByte(Val("&H" & strA))
-                    bytB5 = CByte(Val("&H" & strB))
+                    bytFracHigh = CByte(Val("&H" & strA))
+                    bytFracLow = CByte(Val("&H" & strB))
 
                     ' Order on the wire is integer high, integer low, fraction high, fraction low.
                     ' These four characters go out with a count of 2, while the two-character
                     ' values below use 1.
-                    strAccel2008 = CStr(Chr(bytB7)) & CStr(Chr(bytB6)) & CStr(Chr(bytB8)) & CStr(Chr(bytB5))
+                    strAccel2008 = CStr(Chr(bytWholeHigh)) & CStr(Chr(bytWholeLow)) & CStr(Chr(bytFracHigh)) & CStr(Chr(bytFracLow))
                 Else
                     ' A zero slider would divide by zero in 51.2 / feed, so this fixed four-byte
                     ' pattern is sent instead.
@@ -481,8 +481,8 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub lblOffset_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblOffset.DoubleClick
-        Dim bytB3 As Byte
-        Dim bytB4 As Byte
+        Dim bytLow As Byte
+        Dim bytHigh As Byte
 
         Dim strHex As String
         Dim strA As String
@@ -513,9 +513,9 @@ Partial Public Class fclsFormMain
                 strHex = strHex.PadLeft(8, "0")
                 strA = strHex.Substring(4, 2)
                 strB = strHex.Substring(6, 2)
-                bytB4 = CByte(Val("&H" & strA))
-                bytB3 = CByte(Val("&H" & strB))
-                strOffset = CStr(Chr(bytB4)) & CStr(Chr(bytB3))
+                bytHigh = CByte(Val("&H" & strA))
+                bytLow = CByte(Val("&H" & strB))
+                strOffset = CStr(Chr(bytHigh)) & CStr(Chr(bytLow))
 
                 OmniSend(4, 1, strOffset)
 
@@ -533,8 +533,8 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub lblOffsetHome_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblOffsetHome.DoubleClick
-        Dim bytB3 As Byte
-        Dim bytB4 As Byte
+        Dim bytLow As Byte
+        Dim bytHigh As Byte
 
         Dim strHex As String
         Dim strA As String
@@ -565,10 +565,10 @@ Partial Public Class fclsFormMain
                 strA = strHex.Substring(4, 2)
                 strB = strHex.Substring(6, 2)
 
-                bytB4 = CByte(Val("&H" & strA))
-                bytB3 = CByte(Val("&H" & strB))
+                bytHigh = CByte(Val("&H" & strA))
+                bytLow = CByte(Val("&H" & strB))
 
-                strOffsetHome = CStr(Chr(bytB4)) & CStr(Chr(bytB3))
+                strOffsetHome = CStr(Chr(bytHigh)) & CStr(Chr(bytLow))
 
                 OmniSend(7, 1, strOffsetHome)
 
@@ -816,8 +816,8 @@ Partial Public Class fclsFormMain
         Dim strTempComment As String = ""
         Dim strID As String = ""
         Dim strAscii As String = ""
-        Dim strFileType As String = ""
-        Dim strFileType2 As String = ""
+        Dim strHexData As String = ""
+        Dim strVersion As String = ""
         Dim bytConvert(73) As Byte
 
         Try 'Call ErrHandler
@@ -833,12 +833,12 @@ Partial Public Class fclsFormMain
                 FileSystem.FileOpen(FILE_NUMBER, thefile, OpenMode.Input, OpenAccess.Read)
 
                 'get hex data first
-                FileSystem.Input(FILE_NUMBER, strFileType)
+                FileSystem.Input(FILE_NUMBER, strHexData)
 
                 ' A first line starting with "par" marks the older file format. A first line
                 ' shorter than three characters makes Substring throw, which the Catch passes to
                 ' FileErrTrap.
-                If strFileType.Substring(0, 3) = "par" Then
+                If strHexData.Substring(0, 3) = "par" Then
                     'trap if opening old non-cfg file type
 
                     'reset file number
@@ -856,7 +856,7 @@ Partial Public Class fclsFormMain
                     FileSystem.Input(FILE_NUMBER, strID)
 
                     'get version next
-                    FileSystem.Input(FILE_NUMBER, strFileType2)
+                    FileSystem.Input(FILE_NUMBER, strVersion)
 
                     'get comment last
                     FileSystem.Input(FILE_NUMBER, strTempComment)
@@ -866,11 +866,11 @@ Partial Public Class fclsFormMain
 
                     'update app #/id/comments on screen
                     txtIDNumber.Text = strID
-                    gstrVersion = strFileType2
+                    gstrVersion = strVersion
                     ' The version field needs at least two characters: the version digit, then S
                     ' or R. Any other second letter leaves both version buttons as they were.
-                    lblVersion.Text = strFileType2.Substring(0, 1)
-                    Select Case strFileType2.Substring(1, 1)
+                    lblVersion.Text = strVersion.Substring(0, 1)
+                    Select Case strVersion.Substring(1, 1)
                         Case "S"
                             optVersionS.Checked = True
                         Case "R"
@@ -912,7 +912,7 @@ Partial Public Class fclsFormMain
 
                         'convert hex back to decimal
                         bytConvert(intLoop) = CByte(Val("&h" & _
-                                                        strFileType.Substring(bytLoop, 2)))
+                                                        strHexData.Substring(bytLoop, 2)))
                         'increment index
                         intLoop += 1
 
