@@ -86,7 +86,7 @@ Partial Public Class fclsFormMain
                     ' Order on the wire is integer high, integer low, fraction high, fraction low.
                     ' These four characters go out with a count of 2, while the two-character
                     ' values below use 1.
-                    strAccel2008 = CStr(Chr(bytWholeHigh)) & CStr(Chr(bytWholeLow)) & CStr(Chr(bytFracHigh)) & CStr(Chr(bytFracLow))
+                    strAccel2008 = Chr(bytWholeHigh) & Chr(bytWholeLow) & Chr(bytFracHigh) & Chr(bytFracLow)
                 Else
                     ' A zero slider would divide by zero in 51.2 / feed, so this fixed four-byte
                     ' pattern is sent instead.
@@ -504,7 +504,7 @@ Partial Public Class fclsFormMain
 
             Case optVersionS.Checked
 
-                intTempSlew = CInt(hsbOffset.Value)
+                intTempSlew = hsbOffset.Value
                 ' Hex of a negative Integer gives eight digits in two's complement, so padding to
                 ' 8 and taking digits 4-7 yields the low 16 bits for either sign. For example, 300
                 ' gives "0000012C" and bytes 01 2C; -2 gives "FFFFFFFE" and bytes FF FE. Values
@@ -515,7 +515,7 @@ Partial Public Class fclsFormMain
                 strB = strHex.Substring(6, 2)
                 bytHigh = CByte(Val("&H" & strA))
                 bytLow = CByte(Val("&H" & strB))
-                strOffset = CStr(Chr(bytHigh)) & CStr(Chr(bytLow))
+                strOffset = Chr(bytHigh) & Chr(bytLow)
 
                 OmniSend(4, 1, strOffset)
 
@@ -556,7 +556,7 @@ Partial Public Class fclsFormMain
 
             Case optVersionS.Checked
 
-                intTempSlew = CInt(hsbOffsetHome.Value)
+                intTempSlew = hsbOffsetHome.Value
 
                 ' Same 16-bit split as lblOffset, high byte first, sent with first argument 7.
                 strHex = Hex(intTempSlew)
@@ -568,7 +568,7 @@ Partial Public Class fclsFormMain
                 bytHigh = CByte(Val("&H" & strA))
                 bytLow = CByte(Val("&H" & strB))
 
-                strOffsetHome = CStr(Chr(bytHigh)) & CStr(Chr(bytLow))
+                strOffsetHome = Chr(bytHigh) & Chr(bytLow)
 
                 OmniSend(7, 1, strOffsetHome)
 
