@@ -30,7 +30,6 @@ Partial Public Class fclsFormMain
         Dim intTempSlew As Integer
         Dim sngFastFeed As Single
         Dim strAccel2008 As String
-        Dim strAccel8v As String
 
 
         Dim bytFracLow As Byte
@@ -96,8 +95,7 @@ Partial Public Class fclsFormMain
 
                 ' The same slider value is also sent unconverted with first argument 30, after the
                 ' converted one.
-                strAccel8v = CharData(intTempSlew)
-                OmniSend(30, 1, strAccel8v)
+                OmniSend(30, 1, CharData(intTempSlew))
 
             Case optVersionR.Checked
 
@@ -827,10 +825,8 @@ Partial Public Class fclsFormMain
 
                 ' Fields are read in the order mnuSave writes them: hex data, model, ID, version
                 ' plus type letter, comment. Input strips the quotes that WriteLine adds.
-                Dim thefile As String = dlgOpenFile.FileName
-
                 'open file for input
-                FileSystem.FileOpen(FILE_NUMBER, thefile, OpenMode.Input, OpenAccess.Read)
+                FileSystem.FileOpen(FILE_NUMBER, dlgOpenFile.FileName, OpenMode.Input, OpenAccess.Read)
 
                 'get hex data first
                 FileSystem.Input(FILE_NUMBER, strHexData)
@@ -1000,10 +996,9 @@ Partial Public Class fclsFormMain
             If dlgSaveFile.ShowDialog = DialogResult.OK Then
 
                 'open the file
-                Dim thefile As String = dlgSaveFile.FileName
                 ' File number 2 here, 1 in mnuOpen. The WriteLine calls below must keep the order
                 ' mnuOpen reads them back in.
-                FileSystem.FileOpen(2, thefile, OpenMode.Output)
+                FileSystem.FileOpen(2, dlgSaveFile.FileName, OpenMode.Output)
 
                 'get data from screen
                 Call DataSave2(strData)
