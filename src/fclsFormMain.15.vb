@@ -818,7 +818,7 @@ Partial Public Class fclsFormMain
         Dim strVersion As String = ""
         Dim bytConvert(73) As Byte
 
-        Try 'Call ErrHandler
+        Try
 
             'display open file dialog box
             If dlgOpenFile.ShowDialog = DialogResult.OK Then
@@ -835,12 +835,12 @@ Partial Public Class fclsFormMain
                 ' shorter than three characters makes Substring throw, which the Catch passes to
                 ' FileErrTrap.
                 If strHexData.Substring(0, 3) = "par" Then
-                    'trap if opening old non-cfg file type
+                    'if opening old file type
 
                     'reset file number
                     FileSystem.FileClose(FILE_NUMBER)
 
-                    'display old file type exception message
+                    'load old file type
                     OldFile()
 
                 Else
@@ -927,7 +927,7 @@ Partial Public Class fclsFormMain
 
                 End If
 
-            'rescale all trackbars on the screen
+            'rescale the speed trackbars on the screen
             Me.InvokeLostFocus(txtLead, e)
 
             'reset all colors
@@ -1003,7 +1003,7 @@ Partial Public Class fclsFormMain
                 'get data from screen
                 Call DataSave2(strData)
 
-                'get file type (simplex vs. duplex)
+                'get type letter (S or R)
                 Select Case True
                     ' The type letter is appended to the version number on the version line. If
                     ' neither option is checked it stays empty, and that line is too short for
