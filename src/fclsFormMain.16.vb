@@ -196,16 +196,16 @@ Partial Public Class fclsFormMain
     End Sub
     Public Sub ScaleAll()
         Dim i As Byte
-        Dim val1 As String = ""
-        Dim val2 As Single
-        ' Val returns 0 for empty or non-numeric val1, and it stops at the first character it
+        Dim strStroke As String = ""
+        Dim sngStroke As Single
+        ' Val returns 0 for empty or non-numeric strStroke, and it stops at the first character it
         ' cannot read. An empty stroke therefore shows as 00.000.
-        FormatNumber(txtStroke.Text, val1)
-        val2 = CSng(Val(val1))
+        FormatNumber(txtStroke.Text, strStroke)
+        sngStroke = CSng(Val(strStroke))
         ' Rounds to three decimals with at least two integer digits. Under a culture using '.',
         ' 5.2 shows as 05.200 and 123.45 as 123.450. When the text changes, this assignment raises
         ' txtStroke_TextChanged.
-        txtStroke.Text = val2.ToString("00.000")
+        txtStroke.Text = sngStroke.ToString("00.000")
         Call ScaleFactor()
         ' AllPositionHsb runs for indices 1, 2 and 3, in that order.
         For i = 1 To 3
