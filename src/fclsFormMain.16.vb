@@ -177,7 +177,7 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub txtLead_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtLead.KeyPress
-        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar.ToString)
+        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
         ' Rejected keys are dropped silently, unlike in txtIDNumber, which beeps.
         If Not KeyOK(KeyAscii) Then eventArgs.Handled = True
     End Sub
@@ -188,7 +188,7 @@ Partial Public Class fclsFormMain
     End Sub
 
     Private Sub txtStroke_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtStroke.KeyPress
-        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar.ToString)
+        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
         If Not KeyOK(KeyAscii) Then eventArgs.Handled = True
     End Sub
 
