@@ -159,7 +159,7 @@ Partial Public Class fclsFormMain
         Dim KeyAscii As Integer = Asc(eventArgs.KeyChar.ToString.ToUpper)
         If Not KeyOK(KeyAscii) Then
             'Accept A - F (hex allowed)
-            If KeyAscii >= 65 And KeyAscii <= 70 Then
+            If KeyAscii >= Asc("A") And KeyAscii <= Asc("F") Then
                 ' Handled stays False, so the key is passed through to the text box.
                 Exit Sub
             Else
