@@ -26,9 +26,7 @@ Partial Public Class fclsFormMain
         ' 4096 needs a Maximum of at least 4096, or the scroll bar throws.
         hsbCutoffLT.Value = 10
         hsbCutoffUT.Value = 4095
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         hsbCutoffLT.Value = 0
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         hsbCutoffUT.Value = 4096
         With hsbPositionSer
             ' Minimum is lowered before Value is set. After 4–20 mA mode the Minimum is 818 or
@@ -36,7 +34,6 @@ Partial Public Class fclsFormMain
             .Minimum = 0
             .Value = 0
         End With
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         With hsbPositionEmg
             .Minimum = 0
             .Value = 0
@@ -63,15 +60,12 @@ Partial Public Class fclsFormMain
         ' final one.
         hsbCutoffLT.Value = 1
         hsbCutoffUT.Value = 4095
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         hsbCutoffLT.Value = 0
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         hsbCutoffUT.Value = 4096
         With hsbPositionSer
             .Minimum = 818
             .Value = 818
         End With
-        'UPGRADE_WARNING: Scroll event has new parameters and behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="8A6F79A4-DC48-4582-84A2-283A6392F582"'
         With hsbPositionEmg
             .Minimum = 819
             .Value = 819
