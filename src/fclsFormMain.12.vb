@@ -788,8 +788,7 @@ CloseAndExit:
                 .ForeColor = Color.Black
             End With
 
-            ' Panels(2) needs at least three panels.
-            StatusBar1.Panels(2).Text = "  Current Unit ID# " & strTempS & " "
+            sbpPanel2.Text = "  Current Unit ID# " & strTempS & " "
 
 
             ' The first version character labels the version and the second picks R or S; any

@@ -527,7 +527,7 @@ Partial Public Class fclsFormMain
             ' Kept in the same "COMPORT=" form as the line CreateINI writes, then handed to
             ' InitWrite.
             gstrPort = "COMPORT=" & mnuCOMItem.Text
-            StatusBar1.Panels(1).Text = "  Port setting: " & mnuCOMItem.Text & "  "
+            sbpPanel1.Text = "  Port setting: " & mnuCOMItem.Text & "  "
             InitWrite()
         Catch Ex As Exception
         End Try

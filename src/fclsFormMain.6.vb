@@ -155,12 +155,12 @@ Partial Public Class fclsFormMain
         If strInput = "RS&232" Then
             mnuRS232.Checked = True
             mnuRS485.Checked = False
-            StatusBar1.Panels(0).Text = " Line type: RS232 "
+            sbpPanel0.Text = " Line type: RS232 "
             gstrLine = "LINETYPE=0"
         ElseIf strInput = "RS&485" Then
             mnuRS232.Checked = False
             mnuRS485.Checked = True
-            StatusBar1.Panels(0).Text = " Line type: RS485 "
+            sbpPanel0.Text = " Line type: RS485 "
             gstrLine = "LINETYPE=1"
         End If
         Call InitWrite()

@@ -464,11 +464,11 @@ Partial Public Class fclsFormMain
                 Case 0
                     Me.mnuRS232.Checked = True
                     Me.mnuRS485.Checked = False
-                    Me.StatusBar1.Panels(0).Text = " Line type: RS232 "
+                    Me.sbpPanel0.Text = " Line type: RS232 "
                 Case 1
                     Me.mnuRS485.Checked = True
                     Me.mnuRS232.Checked = False
-                    Me.StatusBar1.Panels(0).Text = " Line type: RS485 "
+                    Me.sbpPanel0.Text = " Line type: RS485 "
             End Select
 
             With Me.srlPort
@@ -477,7 +477,7 @@ Partial Public Class fclsFormMain
                 .BaudRate = 19200
             End With
 
-            Me.StatusBar1.Panels(1).Text = "  Port setting: " & Me.gstrPort.Substring(8, 4) & "  "
+            Me.sbpPanel1.Text = "  Port setting: " & Me.gstrPort.Substring(8, 4) & "  "
         Catch ex As Exception
             FileErrTrap()
         End Try
