@@ -58,10 +58,6 @@ Partial Public Class fclsFormMain
 
 #End Region
 
-#Region "FORM_Initialization"
-
-#End Region
-
     ''' <summary>
     ''' SerialPort raises DataReceived, ErrorReceived and PinChanged on a worker thread, not the UI
     ''' thread. A handler bound through this field must therefore use Invoke or BeginInvoke before
